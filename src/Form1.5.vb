@@ -314,7 +314,7 @@ Partial Public Class Form1
 	Bass.BASS_SetConfig(BASSConfig.BASS_CONFIG_BUFFER, 500)
 	outstring = DataGridView1.Item("filepath", DataGridView1.CurrentCell.RowIndex).Value & DataGridView1.Item("FilenameDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value
 	' Lower-cased so ".MP3" matches ".mp3".
-	exetn = LCase(Path.GetExtension(outstring))
+	exetn = LCase(IO.Path.GetExtension(outstring))
 	' Only .m4a and .mp3 create a decoder. Any other extension leaves decoder holding the handle
 	' freed above, so the chain fails and the error branch below reports it.
 	If exetn = "" Then

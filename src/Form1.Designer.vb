@@ -1,4 +1,4 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+﻿<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -194,11 +194,6 @@ Partial Class Form1
     Private CallbackFunc As mp3player.libZPlay.TCallbackFunc
     Private BlockSlideLeft As Boolean
     Private BlockSlideRight As Boolean
-    Private Const WM_SYSCOMMAND As Integer = 274
-    Private Const SC_MAXIMIZE As Integer = 61488
-    Private Const SC_MINIMIZE As Integer = 61472
-    Private Const SC_RESTORE As Integer = 61728
-    Private Const SC_CLOSE As Integer = 61536
     Public _myRecProc As Un4seen.Bass.RECORDPROC
     Public _myDSPProc As Un4seen.Bass.DSPPROC
     Public chan2 As Un4seen.Bass.AddOn.Enc.BASSEncode

@@ -1,4 +1,4 @@
-Imports System, System.Windows.Forms
+﻿Imports System, System.Windows.Forms
 Imports System.Threading
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
@@ -184,6 +184,22 @@ Partial Public Class Form1
         Catch ex As Exception
             MsgBox(settingsmessage, MsgBoxStyle.Critical, "Error updating user settings...")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Keeps each grid column as "displayIndex,width,visible,columnIndex", the display index padded
+    ''' so that the sorted entries come back in display order, and the sorted column and direction.
+    ''' </summary>
+    Public Sub SaveColumns()
+        Dim sc As New System.Collections.Specialized.StringCollection
+        For Each column As DataGridViewColumn In DataGridView1.Columns
+            sc.Add(column.DisplayIndex.ToString("00") & "," & column.Width & "," & column.Visible & "," & column.Index)
+        Next
+        My.Settings.Item("DataGridViewFormColumns") = sc
+        If DataGridView1.SortedColumn IsNot Nothing Then
+            My.Settings.Item("SortedColumnName") = DataGridView1.SortedColumn.Name
+            My.Settings.Item("SortedColumnDirection") = If(DataGridView1.SortOrder = Windows.Forms.SortOrder.Descending, System.ComponentModel.ListSortDirection.Descending, System.ComponentModel.ListSortDirection.Ascending)
+        End If
     End Sub
 
     Private Sub AssignData()

@@ -1,5 +1,21 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Sound
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -1407,5 +1423,115 @@ Partial Class Sound
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
+        AddHandler Me.KeyDown, AddressOf Me.Sound_KeyDown
+        AddHandler Me.KeyPress, AddressOf Me.Sound_KeyPress
+        AddHandler Me.Load, AddressOf Me.Sound_Load
+        AddHandler Me.tempo_trackbar.ValueChanged, AddressOf Me.tempo_trackbar_ValueChanged
+        AddHandler Me.Button3.Click, AddressOf Me.Button3_Click
+        AddHandler Me.Button2.Click, AddressOf Me.Button2_Click
+        AddHandler Me.TrackBar2.ValueChanged, AddressOf Me.TrackBar2_ValueChanged
+        AddHandler Me.TrackBar1.ValueChanged, AddressOf Me.TrackBar1_ValueChanged
+        AddHandler Me.Timer1.Tick, AddressOf Me.Timer1_Tick
+        AddHandler Me.Button13.Click, AddressOf Me.Button13_Click
+        AddHandler Me.Button12.Click, AddressOf Me.Button12_Click
+        AddHandler Me.Button4.Click, AddressOf Me.Button4_Click
+        AddHandler Me.Button5.Click, AddressOf Me.Button5_Click
+        AddHandler Me.Button6.Click, AddressOf Me.Button6_Click
+        AddHandler Me.Button7.Click, AddressOf Me.Button7_Click
+        AddHandler Me.Button8.Click, AddressOf Me.Button8_Click
+        AddHandler Me.Button9.Click, AddressOf Me.Button9_Click
+        AddHandler Me.Button10.Click, AddressOf Me.Button10_Click
+        AddHandler Me.Button11.Click, AddressOf Me.Button11_Click
+        AddHandler Me.FlashTimer.Tick, AddressOf Me.FlashTimer_Tick
+        AddHandler Me.EQ10.Scroll, AddressOf Me.EQ10_Scroll
+        AddHandler Me.EQ9.Scroll, AddressOf Me.EQ9_Scroll
+        AddHandler Me.EQ8.Scroll, AddressOf Me.EQ8_Scroll
+        AddHandler Me.EQ7.Scroll, AddressOf Me.EQ7_Scroll
+        AddHandler Me.EQ6.Scroll, AddressOf Me.EQ6_Scroll
+        AddHandler Me.EQ5.Scroll, AddressOf Me.EQ5_Scroll
+        AddHandler Me.EQ4.Scroll, AddressOf Me.EQ4_Scroll
+        AddHandler Me.EQ3.Scroll, AddressOf Me.EQ3_Scroll
+        AddHandler Me.EQ2.Scroll, AddressOf Me.EQ2_Scroll
+        AddHandler Me.EQ1.Scroll, AddressOf Me.EQ1_Scroll
+        AddHandler Me.Button14.Click, AddressOf Me.Button14_Click
+        AddHandler Me.CheckBox11.CheckedChanged, AddressOf Me.CheckBox11_CheckedChanged
+        AddHandler Me.CheckBox1.CheckedChanged, AddressOf Me.CheckBox1_CheckedChanged
+        AddHandler Me.CheckBox2.CheckedChanged, AddressOf Me.CheckBox2_CheckedChanged
+        AddHandler Me.CheckBox3.CheckedChanged, AddressOf Me.CheckBox3_CheckedChanged
+        AddHandler Me.CheckBox4.CheckedChanged, AddressOf Me.CheckBox4_CheckedChanged
+        AddHandler Me.CheckBox12.CheckedChanged, AddressOf Me.CheckBox12_CheckedChanged
+        AddHandler Me.phasereffectcombo.SelectedIndexChanged, AddressOf Me.phasereffectcombo_SelectedIndexChanged
+        AddHandler Me.echo_delay.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.echo_wetdrymix.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.reverb_delay.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.reverb_mix.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.chorus_delay.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.chorus_depth.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.chorus_feedback.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.chorus_freq.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.chorus_wetdrymix.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.flanger_wetdrymix.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.flanger_feedback.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.flanger_freq.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.flanger_delay.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
+        AddHandler Me.flanger_depth.ValueChanged, AddressOf Me.EffectTrackbar_ValueChanged
     End Sub
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents chorus_wetdrymix As System.Windows.Forms.TrackBar
+    Friend WithEvents chorus_feedback As System.Windows.Forms.TrackBar
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents chorus_freq As System.Windows.Forms.TrackBar
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents chorus_delay As System.Windows.Forms.TrackBar
+    Friend WithEvents chorus_depth As System.Windows.Forms.TrackBar
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents flanger_wetdrymix As System.Windows.Forms.TrackBar
+    Friend WithEvents flanger_feedback As System.Windows.Forms.TrackBar
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents flanger_freq As System.Windows.Forms.TrackBar
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents flanger_delay As System.Windows.Forms.TrackBar
+    Friend WithEvents flanger_depth As System.Windows.Forms.TrackBar
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents reverb_mix As System.Windows.Forms.TrackBar
+    Friend WithEvents reverb_delay As System.Windows.Forms.TrackBar
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents echo_delay As System.Windows.Forms.TrackBar
+    Friend WithEvents echo_wetdrymix As System.Windows.Forms.TrackBar
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
 End Class

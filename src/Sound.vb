@@ -1,4 +1,4 @@
-Imports Un4seen.Bass
+﻿Imports Un4seen.Bass
 Imports Un4seen.Bass.Misc
 Imports Un4seen.Bass.AddOn.Enc
 Imports Un4seen.Bass.AddOn.Tags
@@ -63,6 +63,7 @@ Partial Public Class Sound
     ''' Collects every control depth-first, with each container added before its children.
     ''' </summary>
     Private Function EnumerateAllControlsOnAForm(ByVal oForm As Form) As Microsoft.VisualBasic.Collection
+        Dim oCollection As New Microsoft.VisualBasic.Collection
         For Each oControl In oForm.Controls
             oCollection.Add(oControl)
 
@@ -645,4 +646,101 @@ Partial Public Class Sound
             MsgBox(settingsmessage, MsgBoxStyle.Critical, "Error updating user settings...")
         End Try
     End Sub
+
+    ''' <summary>The effect handle on Stream of each effect that is on, by effect name.</summary>
+    Private ReadOnly effectHandles As New Dictionary(Of String, Integer)
+
+    ''' <summary>Each effect track bar's value label and its text.</summary>
+    Private Shared ReadOnly TrackbarLabels As String(,) = {{"echo_delay", "Label1", "Delay {0}ms"}, {"echo_wetdrymix", "Label2", "WetDry {0}%"},
+        {"reverb_delay", "Label3", "Delay {0}ms"}, {"reverb_mix", "Label4", "Mix {0}db"},
+        {"chorus_delay", "Label5", "Delay {0}ms"}, {"chorus_depth", "Label6", "Depth {0}%"}, {"chorus_feedback", "Label7", "Feedback {0}%"}, {"chorus_freq", "Label8", "Frequency {0}"}, {"chorus_wetdrymix", "Label9", "WetDry {0}%"},
+        {"flanger_wetdrymix", "Label10", "WetDry {0}%"}, {"flanger_feedback", "Label11", "Feedback {0}%"}, {"flanger_freq", "Label12", "Frequency {0}"}, {"flanger_delay", "Label13", "Delay {0}ms"}, {"flanger_depth", "Label14", "Depth {0}%"}}
+
+    ''' <summary>Phaser settings by name: dry mix, wet mix, feedback, rate, range, frequency.</summary>
+    Private Shared ReadOnly PhaserPresets As New Dictionary(Of String, Single()) From {
+        {"Default", {0.999F, 0.999F, 0, 1, 4, 100}}, {"Basic", {0.999F, 0.999F, 0, 1, 4, 100}},
+        {"Fast", {0.999F, 0.999F, 0, 2, 4.5F, 100}}, {"Invert Feedback", {0.999F, -0.999F, -0.6F, 1, 4, 100}},
+        {"Medium", {0.999F, 0.999F, 0, 0.5F, 3, 300}}, {"Shift", {0.999F, 0.999F, 0, 0.1F, 4, 300}},
+        {"Feedback", {0.999F, 0.999F, 0.6F, 0.2F, 6, 200}}, {"Slow Invert Shift Feedback", {0.999F, -0.999F, -0.6F, 0.2F, 7, 100}},
+        {"Tremolo Wah", {0.999F, 0.999F, 0.6F, 1, 4, 60}}}
+
+    ''' <summary>Takes the effect off Stream and, when on, puts it back with these parameters.</summary>
+    Private Sub ApplyEffect(ByVal name As String, ByVal effectOn As Boolean, ByVal type As BASSFXType, ByVal parameters As Object)
+        Dim fx As Integer
+        If effectHandles.TryGetValue(name, fx) Then
+            Bass.BASS_ChannelRemoveFX(Stream, fx)
+            effectHandles.Remove(name)
+        End If
+        If Not effectOn OrElse Stream = 0 Then Exit Sub
+        fx = Bass.BASS_ChannelSetFX(Stream, type, 1)
+        If fx <> 0 AndAlso Bass.BASS_FXSetParameters(fx, parameters) Then effectHandles(name) = fx
+    End Sub
+
+    Public Sub doecho()
+        ApplyEffect("echo", echoON, BASSFXType.BASS_FX_DX8_ECHO, New BASS_DX8_ECHO With {.fWetDryMix = echo_wetdrymix.Value, .fLeftDelay = echo_delay.Value, .fRightDelay = echo_delay.Value})
+    End Sub
+
+    Public Sub doreverb()
+        ApplyEffect("reverb", reverbON, BASSFXType.BASS_FX_DX8_REVERB, New BASS_DX8_REVERB With {.fReverbMix = reverb_mix.Value, .fReverbTime = reverb_delay.Value})
+    End Sub
+
+    Public Sub doflanger()
+        ApplyEffect("flanger", flangerON, BASSFXType.BASS_FX_DX8_FLANGER, New BASS_DX8_FLANGER With {.fWetDryMix = flanger_wetdrymix.Value, .fDepth = flanger_depth.Value, .fFeedback = flanger_feedback.Value, .fFrequency = flanger_freq.Value, .fDelay = flanger_delay.Value})
+    End Sub
+
+    Public Sub dochorus()
+        ApplyEffect("chorus", chorusON, BASSFXType.BASS_FX_DX8_CHORUS, New BASS_DX8_CHORUS With {.fWetDryMix = chorus_wetdrymix.Value, .fDepth = chorus_depth.Value, .fFeedback = chorus_feedback.Value, .fFrequency = chorus_freq.Value, .fDelay = chorus_delay.Value})
+    End Sub
+
+    Public Sub dophaser()
+        Dim p() As Single = PhaserPresets(If(PhaserPresets.ContainsKey(If(PhaserEffectSelected, "")), PhaserEffectSelected, "Default"))
+        ApplyEffect("phaser", PhaserON, BASSFXType.BASS_FX_BFX_PHASER, New Un4seen.Bass.AddOn.Fx.BASS_BFX_PHASER With {.fDryMix = p(0), .fWetMix = p(1), .fFeedback = p(2), .fRate = p(3), .fRange = p(4), .fFreq = p(5)})
+    End Sub
+
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        echoON = CheckBox1.Checked
+        doecho()
+    End Sub
+
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        reverbON = CheckBox2.Checked
+        doreverb()
+    End Sub
+
+    Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        flangerON = CheckBox3.Checked
+        doflanger()
+    End Sub
+
+    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        chorusON = CheckBox4.Checked
+        dochorus()
+    End Sub
+
+    Private Sub CheckBox12_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        PhaserON = CheckBox12.Checked
+        dophaser()
+    End Sub
+
+    Private Sub phasereffectcombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        PhaserEffectSelected = phasereffectcombo.Text
+        dophaser()
+    End Sub
+
+    ''' <summary>Keeps the value for Restore_Trackbars, shows it in the track bar's label and puts
+    ''' the effect on again with it.</summary>
+    Private Sub EffectTrackbar_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim bar As TrackBar = DirectCast(sender, TrackBar)
+        SavedTrackbars(bar.Name) = bar.Value
+        For i As Integer = 0 To TrackbarLabels.GetUpperBound(0)
+            If TrackbarLabels(i, 0) = bar.Name Then Controls.Find(TrackbarLabels(i, 1), True)(0).Text = String.Format(TrackbarLabels(i, 2), bar.Value)
+        Next
+        Select Case bar.Name.Split("_"c)(0)
+            Case "echo" : doecho()
+            Case "reverb" : doreverb()
+            Case "flanger" : doflanger()
+            Case "chorus" : dochorus()
+        End Select
+    End Sub
+
 End Class

@@ -1,0 +1,2 @@
+Public Class BPMForm
+End Class

@@ -1,0 +1,2 @@
+Public Class Convert
+End Class

@@ -1,0 +1,2 @@
+Public Class Find
+End Class

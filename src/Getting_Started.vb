@@ -1,0 +1,2 @@
+Public Class Getting_Started
+End Class

@@ -1,0 +1,2 @@
+Public Class Options
+End Class

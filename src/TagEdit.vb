@@ -1,0 +1,2 @@
+Public Class TagEdit
+End Class

@@ -1,0 +1,2 @@
+Public Class TagEdit2
+End Class

@@ -1,0 +1,2 @@
+Public Class albumart
+End Class

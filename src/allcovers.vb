@@ -1,0 +1,2 @@
+Public Class allcovers
+End Class

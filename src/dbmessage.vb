@@ -1,0 +1,2 @@
+Public Class dbmessage
+End Class

@@ -1,0 +1,38 @@
+CREATE TABLE table1 (
+    seq INTEGER PRIMARY KEY AUTOINCREMENT,
+    artist varchar(255),
+    title varchar(255),
+    album varchar(255),
+    genre varchar(255),
+    year varchar(4),
+    comment varchar(255),
+    filename memo,
+    filepath memo,
+    mysize INTEGER,
+    filedatetime DATETIME,
+    lastplayed DATETIME,
+    tracklength varchar(10),
+    vbr varchar(10),
+    bitrate varchar(10),
+    samplerate varchar(10),
+    bpm INTEGER,
+    mpegtype varchar(60),
+    protection varchar(20),
+    lyrics memo,
+    bio memo,
+    "check" YESNO,
+    playlistorder INTEGER,
+    rand INTEGER,
+    karaoke YESNO,
+    karaoketimes memo,
+    cover YESNO
+);
+CREATE TABLE table2 (
+    seq INTEGER PRIMARY KEY AUTOINCREMENT,
+    ID varchar(255),
+    artist varchar(255),
+    title varchar(255),
+    path memo,
+    filename memo,
+    sortorder INTEGER
+);

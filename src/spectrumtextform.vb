@@ -1,0 +1,2 @@
+Public Class spectrumtextform
+End Class

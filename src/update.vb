@@ -1,0 +1,2 @@
+Public Class update
+End Class
