@@ -90,7 +90,7 @@ Partial Public Class Form1
             DataGridView1.Columns("bpm").DisplayIndex = 16
             DataGridView1.Columns("mpegtype").DisplayIndex = 17
             DataGridView1.Columns("protection").DisplayIndex = 18
-            DataGridView1.Columns("filenameDataGridViewTextBoxColumn").DisplayIndex = 19
+            DataGridView1.Columns("FilenameDataGridViewTextBoxColumn").DisplayIndex = 19
             DataGridView1.Columns("comment").DisplayIndex = 20
             DataGridView1.Columns("filepath").DisplayIndex = 21
             DataGridView1.Columns("lyrics").DisplayIndex = 22
@@ -115,7 +115,7 @@ Partial Public Class Form1
             DataGridView1.Columns("filedatetime").Visible = True
             DataGridView1.Columns("mpegtype").Visible = True
             DataGridView1.Columns("protection").Visible = True
-            DataGridView1.Columns("filenameDataGridViewTextBoxColumn").Visible = True
+            DataGridView1.Columns("FilenameDataGridViewTextBoxColumn").Visible = True
             DataGridView1.Columns("comment").Visible = True
             DataGridView1.Columns("filepath").Visible = True
             DataGridView1.Columns("lyrics").Visible = True
@@ -138,7 +138,7 @@ Partial Public Class Form1
             DataGridView1.Columns("filedatetime").Width = 100
             DataGridView1.Columns("mpegtype").Width = 180
             DataGridView1.Columns("protection").Width = 55
-            DataGridView1.Columns("filenameDataGridViewTextBoxColumn").Width = 190
+            DataGridView1.Columns("FilenameDataGridViewTextBoxColumn").Width = 190
             DataGridView1.Columns("comment").Width = 250
             DataGridView1.Columns("filepath").Width = 300
             DataGridView1.Columns("lyrics").Width = 200

@@ -368,7 +368,7 @@ Partial Public Class Form1
 		ToolStripButton3.Text = "Stop"
 		mytooltiptext = "Stop"
 
-		DataGridView1.Item("LastplayedDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value = Now
+		DataGridView1.Item("lastplayedDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value = Now
 		MyProrgressBar.Top = ProgressTopMargin
 		VolumeCtl.Top = VolTopMargin
 		Timer1.Enabled = True

@@ -126,7 +126,7 @@ Partial Public Class Form1
         ' Seq keys are collected before any row is deleted, because deleting a bound row changes
         ' SelectedRows while it would still be enumerated.
         For Each dr In DataGridView1.SelectedRows
-            arr1(arrcnt) = dr.Cells("seqDataGridViewTextBoxColumn").Value
+            arr1(arrcnt) = dr.Cells("SeqDataGridViewTextBoxColumn").Value
 
             arrcnt += 1
         Next

@@ -180,7 +180,7 @@ jump:
 
         For Each row In DataGridView1.Rows
             ' Library rows are matched by filename and path, trimmed and case-insensitive.
-            If LCase(Trim(row.Cells("FileNameDataGridViewTextBoxColumn").Value)) = LCase(Trim(PLfilename)) Then
+            If LCase(Trim(row.Cells("FilenameDataGridViewTextBoxColumn").Value)) = LCase(Trim(PLfilename)) Then
                 If LCase(Trim(row.Cells("filepath").Value)) = LCase(Trim(PLpath)) Then
                     row.Cells("playlist").Value = True
                     ' The playlist position becomes the library sort key, so playlist tracks come
