@@ -95,7 +95,7 @@ Namespace Global.System.Data.OleDb
             Using read As New SqliteCommand("SELECT sql FROM sqlite_master WHERE type = 'table' AND name = @name COLLATE NOCASE", db)
                 read.Parameters.AddWithValue("@name", alter.Groups(1).Value)
                 Dim definition As String = CStr(read.ExecuteScalar())
-                Dim changed As String = Regex.Replace(definition, "([(,]\s*""?" & alter.Groups(2).Value & """?\s+)[^,)]+(\(\d+\))?", "${1}" & alter.Groups(3).Value, RegexOptions.IgnoreCase)
+                Dim changed As String = Regex.Replace(definition, "([(,]\s*""?" & alter.Groups(2).Value & """?\s+)\w+(\s*\(\s*\d+\s*\))?", "${1}" & alter.Groups(3).Value, RegexOptions.IgnoreCase)
                 Using version As New SqliteCommand("PRAGMA schema_version", db)
                     Dim schemaVersion As Long = CLng(version.ExecuteScalar())
                     Using write As New SqliteCommand("PRAGMA writable_schema = ON; UPDATE sqlite_master SET sql = @sql WHERE type = 'table' AND name = @name COLLATE NOCASE; PRAGMA schema_version = " & (schemaVersion + 1) & "; PRAGMA writable_schema = OFF;", db)

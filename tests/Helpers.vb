@@ -1,0 +1,97 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs test code on one long-lived UI thread, as the program's default form instances live on the
+''' thread that made them, and closes any modal dialog or message box that comes up meanwhile,
+''' keeping its text in Dialogs.
+''' </summary>
+Public Module Ui
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private ReadOnly worker As Thread = StartWorker()
+    Public ReadOnly Dialogs As New List(Of String)
+
+    Private Function StartWorker() As Thread
+        Dim t As New Thread(Sub()
+                                For Each action As Action In work.GetConsumingEnumerable()
+                                    action()
+                                Next
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        Return t
+    End Function
+
+    Public Sub Run(ByVal action As Action)
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim
+            work.Add(Sub()
+                         Dim closer As New System.Windows.Forms.Timer With {.Interval = 300}
+                         AddHandler closer.Tick, AddressOf CloseDialogs
+                         closer.Start()
+                         Try
+                             action()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             closer.Dispose()
+                             done.Set()
+                         End Try
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
+    End Sub
+
+    Private Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.Modal Then
+                Dialogs.Add(f.Text & ": " & String.Join(" ", AllControls(f).Select(Function(c) c.Text)))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Private Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    ''' <summary>Calls a member of the program that the program itself calls from an event.</summary>
+    Public Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
+        Dim method As MethodInfo = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+        Try
+            Return method.Invoke(target, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+End Module
+
+''' <summary>A music.mdb of its own for each test, in a new folder that the program reads as its
+''' data directory.</summary>
+Public Module Library
+    Public ReadOnly DataFolder As String = IO.Path.GetDirectoryName(GetType(Library).Assembly.Location) & IO.Path.DirectorySeparatorChar & "data" & IO.Path.DirectorySeparatorChar
+
+    Public Function NewDatabase(Optional ByVal schema As String = Nothing) As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "mp3player-tests-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim sql As String = If(schema, IO.File.ReadAllText(DataFolder & "music.sql"))
+        Using db As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & IO.Path.Combine(folder, "music.mdb") & ";Version=3")
+            db.Open()
+            Using command As New Mono.Data.Sqlite.SqliteCommand(sql, db)
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+        AppDomain.CurrentDomain.SetData("DataDirectory", folder)
+        Return folder
+    End Function
+
+    ''' <summary>Copies the test MP3 into the folder under the name given.</summary>
+    Public Function CopyTrack(ByVal folder As String, ByVal name As String) As String
+        Dim file As String = IO.Path.Combine(folder, name)
+        IO.File.Copy(DataFolder & "tone.mp3", file, True)
+        Return file
+    End Function
+End Module
