@@ -1,4 +1,4 @@
-Public Class check
+﻿Public Class check
     Public fileselected As Boolean
     Public path As String
     Public stopwaiting As Boolean
@@ -141,7 +141,7 @@ LOCATEMISSING:
                     Dim fpath As String
                     ' Gives the 1-based position of the last "\". For "C:\Music\a.mp3" n is 9,
                     ' path is "C:\Music\" and fpath is "a.mp3".
-                    n = InStrRev(title, "\", -1, CompareMethod.Text) 'look for last \ in path
+                    n = InStrRev(title, IO.Path.DirectorySeparatorChar, -1, CompareMethod.Text) 'look for last \ in path
                     If n = 0 Then
                         GoTo REDO
                     End If
@@ -152,7 +152,7 @@ LOCATEMISSING:
                     ' With the box ticked, a manual pick is also checked for existence.
                     If CheckBox1.Checked Then
                         If path = "" Then
-                            n = InStrRev(title, "\", -1, CompareMethod.Text) 'look for last \ in path
+                            n = InStrRev(title, IO.Path.DirectorySeparatorChar, -1, CompareMethod.Text) 'look for last \ in path
                             If n = 0 Then
                                 GoTo REDO
                             End If
@@ -168,7 +168,7 @@ LOCATEMISSING:
                             End If
                         End If
                     End If
-                    n1 = InStrRev(title, "\", -1, CompareMethod.Text) 'look for last \ in path
+                    n1 = InStrRev(title, IO.Path.DirectorySeparatorChar, -1, CompareMethod.Text) 'look for last \ in path
                     If n1 <> 0 Then
                         path = Mid(title, 1, n1)
                         filename = Mid(title, n1 + 1)

@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
@@ -136,11 +136,11 @@ Partial Public Class Form1
                     str = str.Replace("</string>", "")
                     str = str.Replace("file://localhost/", "")
                     str = str.Replace("%20", " ")
-                    str = str.Replace("/", "\")
+                    str = str.Replace("/", IO.Path.DirectorySeparatorChar)
 
                     ' InStrRev returns 0 when there is no backslash, so Mid then takes the
                     ' whole string as the file name.
-                    plbuff = InStrRev(str, "\", -1, CompareMethod.Text)
+                    plbuff = InStrRev(str, IO.Path.DirectorySeparatorChar, -1, CompareMethod.Text)
                     ' A value is dropped only when it has no backslash and is shorter than 5
                     ' characters.
                     If plbuff = 0 AndAlso str.Length < 5 Then Continue Do
@@ -244,7 +244,7 @@ Partial Public Class Form1
                             Continue Do
                         End If
 
-                        plbuff = InStrRev(line, "\", -1, CompareMethod.Text)
+                        plbuff = InStrRev(line, IO.Path.DirectorySeparatorChar, -1, CompareMethod.Text)
                         If plbuff = 0 AndAlso line.Length < 5 Then
                             skipcheck = False
                             Continue Do
@@ -367,7 +367,7 @@ Partial Public Class Form1
 
         ' The file is named after the playlist, and an existing file of that name is
         ' overwritten.
-        music = loadfile.SelectedPath & "\" & ToolStripLabel2.Text & ".m3u"
+        music = loadfile.SelectedPath & IO.Path.DirectorySeparatorChar & ToolStripLabel2.Text & ".m3u"
         Try
             Using sw As New StreamWriter(music)
                 sw.Write(writeexport)

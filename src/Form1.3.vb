@@ -1,4 +1,4 @@
-Imports System.Data
+﻿Imports System.Data
 Imports System.Data.OleDb
 Imports System.IO
 Imports System.Management
@@ -426,7 +426,7 @@ Partial Public Class Form1
             Else
                 progresscount += 1
                 folderprogress.ProgressBar1.Value = progresscount
-                Start = InStrRev(myFile, "\", -1, CompareMethod.Text)
+                Start = InStrRev(myFile, IO.Path.DirectorySeparatorChar, -1, CompareMethod.Text)
                 If Start = Nothing Then
                     Continue For
                 Else

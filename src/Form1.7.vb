@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+﻿Imports System.Data.SqlClient
 Imports System
 Imports System.Runtime.InteropServices
 Imports TagLib
@@ -24,7 +24,7 @@ Partial Public Class Form1
         'get file path sans file name
         Dim pos As Integer
         ' InStrRev finds the last backslash. A name without any folder gives 0 and is not added.
-        pos = InStrRev(dropfile, "\", , CompareMethod.Text)
+        pos = InStrRev(dropfile, IO.Path.DirectorySeparatorChar, , CompareMethod.Text)
 
         If pos = 0 Then
             Exit Sub

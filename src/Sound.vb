@@ -264,7 +264,7 @@ Partial Public Class Sound
             rectitle = "Recorded " & Format(Now, "hh:mm:ss dd/MM/yyyy")
 
             'Set the recording title
-            recordfileandpath = My.Settings.mp3path & "\" & "MP3LibraryPlayerRecording" & Format(Now, "-dd-MM-yy-hh-mm-ss") & ".mp3"
+            recordfileandpath = My.Settings.mp3path & IO.Path.DirectorySeparatorChar & "MP3LibraryPlayerRecording" & Format(Now, "-dd-MM-yy-hh-mm-ss") & ".mp3"
 
             ' The lone "-" makes lame read audio from standard input, which BASS_Encode_Start
             ' feeds from chan2. The title and path are quoted so spaces in them survive.

@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports Microsoft.VisualBasic.FileIO
 Public Class backup
 
@@ -60,7 +60,7 @@ Public Class backup
         Try
             ' With AllDialogs, Windows shows its own progress and overwrite prompts. DoNothing
             ' means cancelling one of them raises no exception, so the steps below still run.
-            My.Computer.FileSystem.CopyFile(System.AppDomain.CurrentDomain.BaseDirectory & "music.mdb", d.SelectedPath & "\" & backupname, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+            My.Computer.FileSystem.CopyFile(System.AppDomain.CurrentDomain.BaseDirectory & "music.mdb", d.SelectedPath & IO.Path.DirectorySeparatorChar & backupname, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
 
             'check if genres saved as settings
             Dim genresstring = ""
@@ -85,7 +85,7 @@ Public Class backup
                 genresstring = Microsoft.VisualBasic.Left(genresstring, genresstring.Length - 1)
             End If
 
-            My.Computer.FileSystem.WriteAllText(d.SelectedPath & "\" & backupgenresname, genresstring, False)
+            My.Computer.FileSystem.WriteAllText(d.SelectedPath & IO.Path.DirectorySeparatorChar & backupgenresname, genresstring, False)
             '==========================
 
             'check if genres saved as settings
@@ -105,10 +105,10 @@ Public Class backup
             If Microsoft.VisualBasic.Right(genresstring, 1) = "|" Then
                 genresstring = Microsoft.VisualBasic.Left(genresstring, genresstring.Length - 1)
             End If
-            My.Computer.FileSystem.WriteAllText(d.SelectedPath & "\" & backupgenresname, vbCrLf & genresstring, True)
+            My.Computer.FileSystem.WriteAllText(d.SelectedPath & IO.Path.DirectorySeparatorChar & backupgenresname, vbCrLf & genresstring, True)
             '==========================
 
-            MessageBox.Show("Library Db successfully copied to:" & vbCrLf & vbCrLf & d.SelectedPath & "\" & backupname2, "Backup successful...", MessageBoxButtons.OK)
+            MessageBox.Show("Library Db successfully copied to:" & vbCrLf & vbCrLf & d.SelectedPath & IO.Path.DirectorySeparatorChar & backupname2, "Backup successful...", MessageBoxButtons.OK)
 
         Catch
             MessageBox.Show("Error backing up library database!", "Backup error...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

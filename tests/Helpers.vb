@@ -48,7 +48,8 @@ Public Module Ui
     Private Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal Then
-                Dialogs.Add(f.Text & ": " & String.Join(" ", AllControls(f).Select(Function(c) c.Text)))
+                Dim message As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                Dialogs.Add(f.Text & ": " & If(message Is Nothing, String.Join(" ", AllControls(f).Select(Function(c) c.Text)), CStr(message.GetValue(f))))
                 f.Close()
             End If
         Next
@@ -94,4 +95,24 @@ Public Module Library
         IO.File.Copy(DataFolder & "tone.mp3", file, True)
         Return file
     End Function
+End Module
+
+''' <summary>The main window as the program starts it, on a library of its own.</summary>
+Public Module Program
+    Public Function Start(Optional ByVal musicFolder As String = Nothing) As Form1
+        Dim folder As String = Library.NewDatabase()
+        Global.mp3player.My.Settings.mp3path = If(musicFolder, folder)
+        Global.mp3player.My.Settings.Save()
+        Global.mp3player.My.MySettings.Default.Item("DataGridViewFormColumns") = Nothing
+        Global.mp3player.My.Forms.Form1 = Nothing
+        Dim main As Form1 = Global.mp3player.My.Forms.Form1
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>Scans the music folder with the toolbar's Scan button.</summary>
+    Public Sub Scan(ByVal main As Form1)
+        main.ToolStripButton1_Click(main.ToolStripButton1, EventArgs.Empty)
+    End Sub
 End Module
