@@ -143,6 +143,7 @@ Partial Class Form1
         Me.VersionTimer = New System.Windows.Forms.Timer(Me.components)
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.WebBrowser1 = New System.Windows.Forms.WebBrowser()
+        Me.tTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.skillgrid, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -59,6 +59,15 @@ Public Module Ui
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
+    ''' <summary>Lets the program's timers and events run for the given time.</summary>
+    Public Sub Wait(ByVal milliseconds As Integer)
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(milliseconds)
+        While DateTime.Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+
     ''' <summary>Calls a member of the program that the program itself calls from an event.</summary>
     Public Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
         Dim method As MethodInfo = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
@@ -108,6 +117,20 @@ Public Module Program
         Dim main As Form1 = Global.mp3player.My.Forms.Form1
         main.Show()
         Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>A library of the given tracks (copies of the test MP3), scanned in.</summary>
+    Public Function StartWithTracks(ByVal ParamArray names As String()) As Form1
+        Dim music As String = IO.Path.Combine(IO.Path.GetTempPath(), "mp3player-music-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(music)
+        For Each name As String In names
+            Library.CopyTrack(music, name)
+        Next
+        Dim main As Form1 = Start(music)
+        Scan(main)
+        main.DataGridView1.Sort(main.FilenameDataGridViewTextBoxColumn, System.ComponentModel.ListSortDirection.Ascending)
+        main.DataGridView1.CurrentCell = main.DataGridView1.Item("ArtistDataGridViewTextBoxColumn", 0)
         Return main
     End Function
 

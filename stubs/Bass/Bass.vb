@@ -153,8 +153,16 @@ Namespace Global.Un4seen.Bass
             Return True
         End Function
 
+        Private Shared globalVolume As Single = 1
+
         Public Shared Function BASS_SetVolume(ByVal volume As Single) As Boolean
+            If volume < 0 OrElse volume > 1 Then Return False
+            globalVolume = volume
             Return True
+        End Function
+
+        Public Shared Function BASS_GetVolume() As Single
+            Return globalVolume
         End Function
 
         Public Shared Function BASS_SetConfig(ByVal config As BASSConfig, ByVal value As Integer) As Boolean
