@@ -2,6 +2,8 @@ Imports System.Collections.Concurrent
 Imports System.Reflection
 Imports System.Threading
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs test code on one long-lived UI thread, as the program's default form instances live on the
 ''' thread that made them, and closes any modal dialog or message box that comes up meanwhile,
@@ -36,6 +38,7 @@ Public Module Ui
                          Catch ex As Exception
                              failure = ex
                          Finally
+                             Global.mp3player.My.Forms.Form1 = Nothing
                              closer.Dispose()
                              done.Set()
                          End Try
@@ -113,7 +116,8 @@ Public Module Program
         Global.mp3player.My.Settings.mp3path = If(musicFolder, folder)
         Global.mp3player.My.Settings.Save()
         Global.mp3player.My.MySettings.Default.Item("DataGridViewFormColumns") = Nothing
-        Global.mp3player.My.Forms.Form1 = Nothing
+        Global.mp3player.Module1.VolumeCtl = New TrackBar
+        Global.mp3player.Module1.MyProrgressBar = New ProgressBar
         Dim main As Form1 = Global.mp3player.My.Forms.Form1
         main.Show()
         Application.DoEvents()
