@@ -533,7 +533,7 @@ nolibrary:
                 Try
                     ' The .lyr file is deleted only after its text is in the grid. Deletion errors
                     ' are ignored, and the file still counts as imported.
-                    My.Computer.FileSystem.DeleteFile(variable1, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+                    FileIO.FileSystem.DeleteFile(variable1, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
                 Catch
                 End Try
 

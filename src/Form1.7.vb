@@ -174,7 +174,7 @@ Partial Public Class Form1
                     ' Path and filename are joined directly, which relies on filepath keeping its
                     ' trailing backslash as stored by adddropped. Only error dialogs are shown,
                     ' and the file goes to the recycle bin.
-                    My.Computer.FileSystem.DeleteFile(row.filepath + row.filename, FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+                    FileIO.FileSystem.DeleteFile(row.filepath + row.filename, FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
                 Catch
 
                     Dim response As MsgBoxResult

@@ -30,6 +30,7 @@ Partial Class Form1
         Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton18 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripComboBox1 = New System.Windows.Forms.ToolStripComboBox()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButton7 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton13 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton10 = New System.Windows.Forms.ToolStripButton()
@@ -64,7 +65,6 @@ Partial Class Form1
         Me.PlayListsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.FindTrackToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CheckTrackToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.UnCheckAllTracksToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -153,7 +153,7 @@ Partial Class Form1
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton3, Me.ToolStripButton6, Me.ToolStripButton4, Me.ToolStripButton2, Me.ToolStripLabel1, Me.ToolStripSeparator1, Me.ToolStripButton1, Me.ToolStripButton18, Me.ToolStripComboBox1, Me.ToolStripButton7, Me.ToolStripButton13, Me.ToolStripButton10, Me.ToolStripButton5, Me.ToolStripButton8, Me.ToolStripButton9, Me.ToolStripButton25, Me.ToolStripButton20, Me.ToolStripButton19, Me.ToolStripButton22, Me.ToolStripButton23, Me.ToolStripButton11, Me.ToolStripButton24, Me.ToolStripButton21, Me.ToolStripButton12, Me.ToolStripButton15})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton3, Me.ToolStripButton6, Me.ToolStripButton4, Me.ToolStripButton2, Me.ToolStripLabel1, Me.ToolStripSeparator1, Me.ToolStripButton1, Me.ToolStripButton18, Me.ToolStripComboBox1, Me.ToolStripSeparator2, Me.ToolStripButton7, Me.ToolStripButton13, Me.ToolStripButton10, Me.ToolStripButton5, Me.ToolStripButton8, Me.ToolStripButton9, Me.ToolStripButton25, Me.ToolStripButton20, Me.ToolStripButton19, Me.ToolStripButton22, Me.ToolStripButton23, Me.ToolStripButton11, Me.ToolStripButton24, Me.ToolStripButton21, Me.ToolStripButton12, Me.ToolStripButton15})
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Top
         Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
@@ -287,7 +287,7 @@ Partial Class Form1
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PlayToolStripMenuItem, Me.PauseToolStripMenuItem, Me.NextToolStripMenuItem, Me.PreviousToolStripMenuItem, Me.ToolStripSeparator4, Me.MP3TagEditToolStripMenuItem, Me.MP3TagToolStripMenuItem, Me.AnalyseBPMToolStripMenuItem, Me.ToolStripMenuItem3, Me.LyricsBiographyToolStripMenuItem, Me.EffectsToolStripMenuItem, Me.PlayListsToolStripMenuItem, Me.ToolStripMenuItem1, Me.ToolStripMenuItem2, Me.ToolStripSeparator2, Me.FindTrackToolStripMenuItem, Me.CheckTrackToolStripMenuItem, Me.UnCheckAllTracksToolStripMenuItem, Me.SelectAllToolStripMenuItem, Me.SelectFirstToolStripMenuItem, Me.SelectLastToolStripMenuItem, Me.DeleteTracToolStripMenuItem, Me.ToolStripSeparator3, Me.PrintToolStripMenuItem, Me.ExcelToolStripMenuItem, Me.OpenContainingFolderToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PlayToolStripMenuItem, Me.PauseToolStripMenuItem, Me.NextToolStripMenuItem, Me.PreviousToolStripMenuItem, Me.ToolStripSeparator4, Me.MP3TagEditToolStripMenuItem, Me.MP3TagToolStripMenuItem, Me.AnalyseBPMToolStripMenuItem, Me.ToolStripMenuItem3, Me.LyricsBiographyToolStripMenuItem, Me.EffectsToolStripMenuItem, Me.PlayListsToolStripMenuItem, Me.ToolStripMenuItem1, Me.ToolStripMenuItem2, Me.FindTrackToolStripMenuItem, Me.CheckTrackToolStripMenuItem, Me.UnCheckAllTracksToolStripMenuItem, Me.SelectAllToolStripMenuItem, Me.SelectFirstToolStripMenuItem, Me.SelectLastToolStripMenuItem, Me.DeleteTracToolStripMenuItem, Me.ToolStripSeparator3, Me.PrintToolStripMenuItem, Me.ExcelToolStripMenuItem, Me.OpenContainingFolderToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.PlayToolStripMenuItem.Name = "PlayToolStripMenuItem"
         Me.PlayToolStripMenuItem.Text = "Play"
@@ -316,7 +316,6 @@ Partial Class Form1
         Me.ToolStripMenuItem1.Text = "Converter"
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
         Me.ToolStripMenuItem2.Text = "Options"
-        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
         Me.FindTrackToolStripMenuItem.Name = "FindTrackToolStripMenuItem"
         Me.FindTrackToolStripMenuItem.Text = "Find track"
         Me.CheckTrackToolStripMenuItem.Name = "CheckTrackToolStripMenuItem"

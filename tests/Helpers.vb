@@ -13,6 +13,8 @@ Public Module Ui
     Private ReadOnly work As New BlockingCollection(Of Action)
     Private ReadOnly worker As Thread = StartWorker()
     Public ReadOnly Dialogs As New List(Of String)
+    ''' <summary>What to answer the next dialogs with: the text of a button to press.</summary>
+    Public ReadOnly Answers As New Queue(Of String)
 
     Private Function StartWorker() As Thread
         Dim t As New Thread(Sub()
@@ -53,6 +55,14 @@ Public Module Ui
             If f.Modal Then
                 Dim message As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 Dialogs.Add(f.Text & ": " & If(message Is Nothing, String.Join(" ", AllControls(f).Select(Function(c) c.Text)), CStr(message.GetValue(f))))
+                If Answers.Count > 0 Then
+                    Dim answer As String = Answers.Dequeue()
+                    Dim button As Button = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = answer)
+                    If button IsNot Nothing Then
+                        button.PerformClick()
+                        Continue For
+                    End If
+                End If
                 f.Close()
             End If
         Next
