@@ -477,14 +477,12 @@ Partial Class Form1
         'skillgrid
         '
         Me.skillgrid.AllowDrop = True
-        Me.skillgrid.AllowUserToAddRows = False
         Me.skillgrid.AllowUserToDeleteRows = False
         Me.skillgrid.ColumnHeadersVisible = False
         Me.skillgrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Artist, Me.Title, Me.Path, Me.Filename, Me.ID, Me.sortorder})
         Me.skillgrid.ContextMenuStrip = Me.ContextMenuStrip2
         Me.skillgrid.Dock = System.Windows.Forms.DockStyle.Fill
         Me.skillgrid.Name = "skillgrid"
-        Me.skillgrid.ReadOnly = True
         Me.skillgrid.RowHeadersVisible = False
         Me.skillgrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.Artist.HeaderText = "Artist"
@@ -528,7 +526,7 @@ Partial Class Form1
         Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 28.0!))
         Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 27.0!))
         Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 90.0!))
         Me.ListBox1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ListBox1.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
         Me.ListBox1.Name = "ListBox1"

@@ -30,12 +30,12 @@ Module Module1
         f.Location = New Point(area.Left + (area.Width - f.Width) \ 2, area.Top + (area.Height - f.Height) \ 2)
     End Sub
 
-    ''' <summary>Sets invalidstring when the text holds a character that a file name may not hold,
-    ''' and says which ones those are.</summary>
+    ''' <summary>Sets invalidstring to whether the text holds a character that a file name may not
+    ''' hold, and if so says which ones those are.</summary>
     Public Sub Check4Invalids(ByVal text As String, ByVal what As String)
         Const invalids As String = "\/:*?""<>|"
-        If text.IndexOfAny(invalids.ToCharArray()) >= 0 Then
-            invalidstring = True
+        invalidstring = text.IndexOfAny(invalids.ToCharArray()) >= 0
+        If invalidstring Then
             MsgBox(what & " cannot contain any of the following characters:" & vbCrLf & "\ / : * ? "" < > |", MsgBoxStyle.Exclamation, "Invalid characters...")
         End If
     End Sub

@@ -13,7 +13,8 @@ Public Module Ui
     Private ReadOnly work As New BlockingCollection(Of Action)
     Private ReadOnly worker As Thread = StartWorker()
     Public ReadOnly Dialogs As New List(Of String)
-    ''' <summary>What to answer the next dialogs with: the text of a button to press.</summary>
+    ''' <summary>What to answer the next dialogs with: the text of a button to press, after
+    ''' "text|" has been typed into the dialog's text box.</summary>
     Public ReadOnly Answers As New Queue(Of String)
 
     Private Function StartWorker() As Thread
@@ -57,6 +58,12 @@ Public Module Ui
                 Dialogs.Add(f.Text & ": " & If(message Is Nothing, String.Join(" ", AllControls(f).Select(Function(c) c.Text)), CStr(message.GetValue(f))))
                 If Answers.Count > 0 Then
                     Dim answer As String = Answers.Dequeue()
+                    If answer.Contains("|") Then
+                        For Each box As TextBox In AllControls(f).OfType(Of TextBox)().Take(1)
+                            box.Text = answer.Split("|"c)(0)
+                        Next
+                        answer = answer.Split("|"c)(1)
+                    End If
                     Dim button As Button = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = answer)
                     If button IsNot Nothing Then
                         button.PerformClick()

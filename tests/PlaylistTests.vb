@@ -1,0 +1,104 @@
+Public Class PlaylistTests
+
+    ''' <summary>A library of three tracks with the playlist panel open and a playlist "Rock" of
+    ''' the first two, checked and added with the playlist's add button.</summary>
+    Private Shared Function WithPlaylist() As Form1
+        Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3", "c.mp3")
+        Ui.CallPrivate(main, "ToolStripButton11_Click", Nothing, EventArgs.Empty)
+        main.TextBox1.Text = "rock"
+        Ui.CallPrivate(main, "Button1_Click", Nothing, EventArgs.Empty)
+        main.DataGridView1.Item("playlist", 0).Value = True
+        main.DataGridView1.Item("playlist", 1).Value = True
+        Ui.CallPrivate(main, "ToolStripButton17_Click", Nothing, EventArgs.Empty)
+        Return main
+    End Function
+
+    Private Shared Function Stored() As List(Of DataRow)
+        Dim data As New musicDataSet
+        Call New musicDataSetTableAdapters.Table2TableAdapter().Fill(data.Table2)
+        Return data.Table2.Rows.Cast(Of DataRow)().OrderBy(Function(r) r("sortorder")).ToList()
+    End Function
+
+    <Fact>
+    Public Sub CreateAddCheckedTracksAndShowPlayTime()
+        Ui.Run(Sub()
+                   Dim main As Form1 = WithPlaylist()
+                   Assert.False(main.SplitContainer1.Panel1Collapsed)
+                   Assert.Equal("Rock", main.ListBox1.Items(0))
+                   Assert.Equal("Rock", main.ToolStripLabel2.Text)
+                   Assert.Equal({"a.mp3", "b.mp3"}, Stored().Select(Function(r) CStr(r("filename"))))
+                   Assert.Equal("Rock", Stored()(0)("ID"))
+                   Assert.StartsWith("2 tracks", main.playtimelabel.Text)
+                   Assert.Contains("4 seconds", main.playtimelabel.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveSelectedTrackFromPlaylist()
+        Ui.Run(Sub()
+                   Dim main As Form1 = WithPlaylist()
+                   main.skillgrid.ClearSelection()
+                   main.skillgrid.Rows(0).Selected = True
+                   Ui.CallPrivate(main, "ToolStripButton14_Click", Nothing, EventArgs.Empty)
+                   Assert.Equal({"b.mp3"}, Stored().Select(Function(r) CStr(r("filename"))))
+                   Assert.StartsWith("1 tracks", main.playtimelabel.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DragReordersThePlaylist()
+        Ui.Run(Sub()
+                   Dim main As Form1 = WithPlaylist()
+                   Dim target As Rectangle = main.skillgrid.GetRowDisplayRectangle(0, False)
+                   Dim screen As Point = main.skillgrid.PointToScreen(New Point(target.Left + 5, target.Top + 3))
+                   Dim data As New DataObject(main.skillgrid.Rows(1))
+                   Ui.CallPrivate(main, "skillgrid_DragDrop", main.skillgrid, New DragEventArgs(data, 0, screen.X, screen.Y, DragDropEffects.Copy, DragDropEffects.Copy))
+                   Assert.Equal({"b.mp3", "a.mp3"}, Stored().Select(Function(r) CStr(r("filename"))))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LoadIntoLibraryChecksThePlaylistTracksAndPlays()
+        Ui.Run(Sub()
+                   Dim main As Form1 = WithPlaylist()
+                   Ui.CallPrivate(main, "ToolStripButton13_Click", Nothing, EventArgs.Empty)
+                   Global.mp3player.My.Settings.playplaylist = True
+                   Ui.CallPrivate(main, "ToolStripButton16_Click", Nothing, EventArgs.Empty)
+                   Global.mp3player.My.Settings.playplaylist = False
+                   Assert.Equal("Play Checked", main.ToolStripComboBox1.SelectedItem)
+                   Dim checkedTracks = main.DataGridView1.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CBool(r.Cells("playlist").Value)).Select(Function(r) CStr(r.Cells("FilenameDataGridViewTextBoxColumn").Value))
+                   Assert.Equal({"a.mp3", "b.mp3"}, checkedTracks.OrderBy(Function(f) f))
+                   Assert.Equal("Stop", main.ToolStripButton3.Text)
+                   Assert.EndsWith("a.mp3", Global.mp3player.Module1.TrackPlaying)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RenameThenDeleteThePlaylist()
+        Ui.Run(Sub()
+                   Dim main As Form1 = WithPlaylist()
+                   Ui.Answers.Enqueue("road trip|OK")
+                   Ui.CallPrivate(main, "RenamePlaylistToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+                   Assert.Equal("Road Trip", main.ToolStripLabel2.Text)
+                   Assert.All(Stored(), Sub(r) Assert.Equal("Road Trip", r("ID")))
+                   Ui.Answers.Enqueue("Yes")
+                   Ui.CallPrivate(main, "Button2_Click", Nothing, EventArgs.Empty)
+                   Assert.Equal(0, main.ListBox1.Items.Count)
+                   Assert.Empty(Stored())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub InvalidOrDuplicateNamesAreRefused()
+        Ui.Run(Sub()
+                   Dim main As Form1 = WithPlaylist()
+                   main.TextBox1.Text = "ROCK"
+                   Ui.CallPrivate(main, "Button1_Click", Nothing, EventArgs.Empty)
+                   main.TextBox1.Text = "a/b"
+                   Ui.CallPrivate(main, "Button1_Click", Nothing, EventArgs.Empty)
+                   Assert.Equal(1, main.ListBox1.Items.Count)
+                   Assert.Contains(Ui.Dialogs, Function(d) d.Contains("already in use"))
+                   Assert.Contains(Ui.Dialogs, Function(d) d.Contains("cannot contain"))
+               End Sub)
+    End Sub
+End Class
