@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Drawing.Drawing2D
 Imports System.ComponentModel
 Imports System.Security.Permissions
@@ -239,6 +239,8 @@ jump:
             Call SelectTrackInLibrary(row.Cells("sortorder").Value, row.Cells("artist").Value, row.Cells("title").Value, row.Cells("filename").Value, row.Cells("path").Value)
         Next
 
+        ' The marks are committed first, as the sort leaves a row still being edited in place.
+        Table1BindingSource.EndEdit()
         DataGridView1.Sort(playlistorder, ComponentModel.ListSortDirection.Ascending)
         DataGridView1.CurrentCell = Nothing
         ' Row 0 exists because an empty library exits at the top.

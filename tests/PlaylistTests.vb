@@ -66,8 +66,7 @@ Public Class PlaylistTests
                    Ui.CallPrivate(main, "ToolStripButton16_Click", Nothing, EventArgs.Empty)
                    Global.mp3player.My.Settings.playplaylist = False
                    Assert.Equal("Play Checked", main.ToolStripComboBox1.SelectedItem)
-                   Dim checkedTracks = main.DataGridView1.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CBool(r.Cells("playlist").Value)).Select(Function(r) CStr(r.Cells("FilenameDataGridViewTextBoxColumn").Value))
-                   Assert.Equal({"a.mp3", "b.mp3"}, checkedTracks.OrderBy(Function(f) f))
+                   Assert.Equal({"a.mp3 True", "b.mp3 True", "c.mp3 False"}, main.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("FilenameDataGridViewTextBoxColumn").Value & " " & r.Cells("playlist").Value))
                    Assert.Equal("Stop", main.ToolStripButton3.Text)
                    Assert.EndsWith("a.mp3", Global.mp3player.Module1.TrackPlaying)
                End Sub)
