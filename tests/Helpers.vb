@@ -14,7 +14,7 @@ Public Module Ui
     Private ReadOnly worker As Thread = StartWorker()
     Public ReadOnly Dialogs As New List(Of String)
     ''' <summary>What to answer the next dialogs with: the text of a button to press, after
-    ''' "text|" has been typed into the dialog's text box.</summary>
+    ''' "text|" has been typed into the dialog's text box (a file dialog's file name).</summary>
     Public ReadOnly Answers As New Queue(Of String)
 
     Private Function StartWorker() As Thread
@@ -59,9 +59,9 @@ Public Module Ui
                 If Answers.Count > 0 Then
                     Dim answer As String = Answers.Dequeue()
                     If answer.Contains("|") Then
-                        For Each box As TextBox In AllControls(f).OfType(Of TextBox)().Take(1)
-                            box.Text = answer.Split("|"c)(0)
-                        Next
+                        Dim boxes As IEnumerable(Of Control) = AllControls(f).OfType(Of TextBox)()
+                        If Not boxes.Any() Then boxes = AllControls(f).OfType(Of ComboBox)().Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Reverse()
+                        boxes.First().Text = answer.Split("|"c)(0)
                         answer = answer.Split("|"c)(1)
                     End If
                     Dim button As Button = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = answer)

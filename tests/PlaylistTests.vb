@@ -101,3 +101,44 @@ Public Class PlaylistTests
                End Sub)
     End Sub
 End Class
+
+Public Class PlaylistFileTests
+
+    Private Shared Function Import(ByVal main As Form1, ByVal name As String, ByVal content As String) As String
+        Dim file As String = IO.Path.Combine(Global.mp3player.My.Settings.mp3path, name)
+        IO.File.WriteAllText(file, content)
+        Ui.Answers.Enqueue(file & "|Open")
+        Ui.CallPrivate(main, "ImportPlaylistToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Return file
+    End Function
+
+    <Fact>
+    Public Sub ImportM3uThenExportIt()
+        Ui.Run(Sub()
+                   Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3", "c.mp3")
+                   Dim folder As String = Global.mp3player.My.Settings.mp3path & IO.Path.DirectorySeparatorChar
+                   Import(main, "road mix.m3u", "#EXTM3U" & vbCrLf & "#EXTINF:-1, x - y" & vbCrLf & "/elsewhere/c.mp3" & vbCrLf & "#EXTINF:-1, x - z" & vbCrLf & "/elsewhere/a.mp3" & vbCrLf & "/elsewhere/b.mp3" & vbCrLf)
+                   Assert.Equal("Road Mix", main.ToolStripLabel2.Text)
+                   Assert.Equal({"c.mp3", "a.mp3"}, main.skillgrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("filename").Value)))
+                   Assert.Equal(folder, main.skillgrid.Rows(0).Cells("path").Value)
+
+                   Ui.Answers.Enqueue("OK")
+                   Ui.CallPrivate(main, "ExportPlaylistToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+                   Dim exported As String = IO.File.ReadAllText(folder & "Road Mix.m3u")
+                   Assert.Equal("#EXTM3U" & vbCrLf & vbCrLf & "#EXTINF:-1, Abba - Waterloo" & vbCrLf & folder & "c.mp3" & vbCrLf & vbCrLf & "#EXTINF:-1, Abba - Waterloo" & vbCrLf & folder & "a.mp3" & vbCrLf & vbCrLf, exported)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImportITunesXmlMatchesTracksByFileName()
+        Ui.Run(Sub()
+                   Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3")
+                   Import(main, "Party.xml", "<dict>" & vbLf & "<key>Location</key><string>file://localhost/C:/My%20Music/b.mp3</string>" & vbLf & "<key>Location</key><string>file://localhost/C:/Music/notes.txt</string>" & vbLf & "</dict>")
+                   Assert.Equal("Party", main.ListBox1.Items(0))
+                   Assert.Equal({"b.mp3"}, main.skillgrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("filename").Value)))
+                   Dim stored As New musicDataSet
+                   Call New musicDataSetTableAdapters.Table2TableAdapter().Fill(stored.Table2)
+                   Assert.Equal("Party", stored.Table2.Rows(0)("ID"))
+               End Sub)
+    End Sub
+End Class
