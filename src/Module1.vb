@@ -43,7 +43,7 @@ Module Module1
     ''' <summary>Puts Sound's effect track bars back to their last values; their handlers set the
     ''' value labels.</summary>
     Public Sub Restore_Trackbars()
-        For Each saved As KeyValuePair(Of String, Integer) In SavedTrackbars
+        For Each saved As KeyValuePair(Of String, Integer) In SavedTrackbars.ToList()
             CType(Sound.Controls.Find(saved.Key, True)(0), TrackBar).Value = saved.Value
         Next
     End Sub
