@@ -61,7 +61,14 @@ Public Class DataGridViewAutoFilterColumnHeaderCell
         Next
         Dim source As BindingSource = DirectCast(DataGridView.DataSource, BindingSource)
         source.Filter = String.Join(" AND ", parts.Select(Function(p) "(" & p & ")"))
-        DataGridView.InvalidateRow(-1)
+        BindingDone(DataGridView)
+    End Sub
+
+    ''' <summary>Raises the grid's DataBindingComplete for the changed filter, which Mono's grid
+    ''' does not raise by itself, so that its handlers can read GetFilterStatus.</summary>
+    Private Shared Sub BindingDone(ByVal grid As DataGridView)
+        grid.Invalidate()
+        grid.GetType().GetMethod("OnDataBindingComplete", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {New DataGridViewBindingCompleteEventArgs(ComponentModel.ListChangedType.Reset)})
     End Sub
 
     ''' <summary>Says how many of the table's rows the filter shows; "" when no filter is on.</summary>
@@ -81,5 +88,6 @@ Public Class DataGridViewAutoFilterColumnHeaderCell
             If cell IsNot Nothing Then cell.selected = Nothing
         Next
         source.RemoveFilter()
+        BindingDone(dataGridView)
     End Sub
 End Class
