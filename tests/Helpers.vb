@@ -52,21 +52,21 @@ Public Module Ui
     End Sub
 
     Private Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Modal).Reverse().Take(1).ToList()
             If f.Modal Then
                 Dim message As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 Dialogs.Add(f.Text & ": " & If(message Is Nothing, String.Join(" ", AllControls(f).Select(Function(c) c.Text)), CStr(message.GetValue(f))))
                 If Answers.Count > 0 Then
                     Dim answer As String = Answers.Dequeue()
                     If answer.Contains("|") Then
-                        Dim boxes As IEnumerable(Of Control) = AllControls(f).OfType(Of TextBox)()
-                        If Not boxes.Any() Then boxes = AllControls(f).OfType(Of ComboBox)().Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Reverse()
-                        boxes.First().Text = answer.Split("|"c)(0)
+                        Dim boxes As IEnumerable(Of Control) = AllControls(f).OfType(Of TextBox)().Where(Function(b) Not TypeOf b.Parent Is UpDownBase)
+                        If Not boxes.Any() Then boxes = AllControls(f).OfType(Of ComboBox)().Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                        boxes.OrderBy(Function(b) b.PointToScreen(Point.Empty).Y).First().Text = answer.Split("|"c)(0)
                         answer = answer.Split("|"c)(1)
                     End If
                     Dim button As Button = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = answer)
                     If button IsNot Nothing Then
-                        button.PerformClick()
+                        f.BeginInvoke(New Action(AddressOf button.PerformClick))
                         Continue For
                     End If
                 End If
@@ -117,6 +117,12 @@ Public Module Library
         AppDomain.CurrentDomain.SetData("DataDirectory", folder)
         Return folder
     End Function
+
+    ''' <summary>Puts Debian's lame beside the program as the lame.exe it looks for.</summary>
+    Public Sub LinkEncoder()
+        Dim lame As String = IO.Path.Combine(Global.mp3player.My.MyProject.Application.Info.DirectoryPath, "lame.exe")
+        If Not IO.File.Exists(lame) Then Process.Start("ln", "-s /usr/bin/lame """ & lame & """").WaitForExit()
+    End Sub
 
     ''' <summary>Copies the test MP3 into the folder under the name given.</summary>
     Public Function CopyTrack(ByVal folder As String, ByVal name As String) As String

@@ -97,8 +97,7 @@ Public Class SoundTests
 
     <Fact>
     Public Sub RecordingEndsAsANewLibraryTrack()
-        Dim lame As String = IO.Path.Combine(Global.mp3player.My.MyProject.Application.Info.DirectoryPath, "lame.exe")
-        If Not IO.File.Exists(lame) Then Process.Start("ln", "-s /usr/bin/lame """ & lame & """").WaitForExit()
+        Library.LinkEncoder()
         Ui.Run(Sub()
                    Dim main As Form1 = PlayingWithPanel()
                    Dim sound As Sound = Global.mp3player.My.Forms.Sound
