@@ -23,8 +23,6 @@ Module Module1
     Public SavedTrackbars As New Dictionary(Of String, Integer)
     Public hVisDC As IntPtr
 
-    Public Declare Function GetDC Lib "user32" (ByVal hwnd As IntPtr) As IntPtr
-
     Public Sub CentreMe(ByVal f As Form)
         Dim area As Rectangle = Screen.FromControl(f).WorkingArea
         f.Location = New Point(area.Left + (area.Width - f.Width) \ 2, area.Top + (area.Height - f.Height) \ 2)

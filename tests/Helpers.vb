@@ -124,6 +124,12 @@ Public Module Library
         If Not IO.File.Exists(lame) Then Process.Start("ln", "-s /usr/bin/lame """ & lame & """").WaitForExit()
     End Sub
 
+    ''' <summary>Puts the program's plugins folder where the test runner's program folder is.</summary>
+    Public Sub LinkPlugins()
+        Dim plugins As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "plugins")
+        If Not IO.Directory.Exists(plugins) Then Process.Start("ln", "-s """ & IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Form1).Assembly.Location), "plugins") & """ """ & plugins & """").WaitForExit()
+    End Sub
+
     ''' <summary>Copies the test MP3 into the folder under the name given.</summary>
     Public Function CopyTrack(ByVal folder As String, ByVal name As String) As String
         Dim file As String = IO.Path.Combine(folder, name)

@@ -1,0 +1,35 @@
+Public Class EffectTests
+
+    <Fact>
+    Public Sub EffectWindowListsPluginsAndStepsThroughTheSpectrumDisplays()
+        Library.LinkPlugins()
+        Ui.Run(Sub()
+                   Dim main As Form1 = Program.StartWithTracks("a.mp3")
+                   main.ToolStripButton3_Click(Nothing, EventArgs.Empty)
+                   main.ToolStripButton22_Click(Nothing, EventArgs.Empty)
+                   Dim window As Effect = Global.mp3player.My.Forms.Effect
+                   Assert.True(window.Visible)
+                   Assert.Equal("Visualization - RabbitHole", window.Text)
+                   Assert.Contains(window.SoniqueToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem)(), Function(i) i.Text = "Rabbithole")
+                   Assert.NotEqual(0, Global.mp3player.Module1.hSFX)
+
+                   Dim spectrum As ToolStripItem = window.ContextMenuStrip1.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Spectrum")
+                   Ui.CallPrivate(window, "ContextMenuStrip1_ItemClicked", window.ContextMenuStrip1, New ToolStripItemClickedEventArgs(spectrum))
+                   Assert.True(window.SpectrumTimer.Enabled)
+                   Assert.True(window.vuleft.Visible)
+                   For n As Integer = 1 To 12
+                       Ui.CallPrivate(window, "PictureBox1_MouseDown", window.PictureBox1, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                   Next
+                   Assert.Equal("Visualization - Spectrum 13 of 14", window.Text)
+                   Assert.True(window.Label1.Visible)
+                   Ui.Wait(200)
+                   Assert.NotNull(window.PictureBox1.Image)
+                   Assert.Equal(0.0, window.vuleft.CircularGauges("Default").Pointers("Default").Value)
+                   Ui.CallPrivate(window, "PictureBox1_MouseDown", window.PictureBox1, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                   Assert.Equal("Visualization - Spectrum 12 of 14", window.Text)
+
+                   main.ToolStripButton22_Click(Nothing, EventArgs.Empty)
+                   Assert.False(window.Visible)
+               End Sub)
+    End Sub
+End Class
