@@ -60,7 +60,7 @@ Public Class backup
         Try
             ' With AllDialogs, Windows shows its own progress and overwrite prompts. DoNothing
             ' means cancelling one of them raises no exception, so the steps below still run.
-            My.Computer.FileSystem.CopyFile(System.AppDomain.CurrentDomain.BaseDirectory & "music.mdb", d.SelectedPath & IO.Path.DirectorySeparatorChar & backupname, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+            FileIO.FileSystem.CopyFile(System.AppDomain.CurrentDomain.BaseDirectory & "music.mdb", d.SelectedPath & IO.Path.DirectorySeparatorChar & backupname, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
 
             'check if genres saved as settings
             Dim genresstring = ""
