@@ -138,6 +138,7 @@ Partial Class Form2
         'Form2
         '
         Me.ClientSize = New System.Drawing.Size(600, 400)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.SplitContainer1)
         Me.Name = "Form2"

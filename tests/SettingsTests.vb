@@ -10,6 +10,9 @@ Public Class SettingsTests
         Global.mp3player.My.Settings.mp3path = ""
         Global.mp3player.My.Settings.Reload()
         Assert.Equal(folder, Global.mp3player.My.Settings.mp3path)
+        Assert.Equal(Color.Yellow.ToArgb(), Global.mp3player.My.Settings.lyricscolor.ToArgb())
+        Assert.Equal(12.0F, Global.mp3player.My.Settings.lyricsfont.Size)
+        Assert.Equal("Play Track", Global.mp3player.My.Settings.DClickAction)
     End Sub
 
     <Fact>
