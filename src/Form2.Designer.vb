@@ -139,8 +139,8 @@ Partial Class Form2
         '
         Me.ClientSize = New System.Drawing.Size(600, 400)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
-        Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.SplitContainer1)
+        Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "Form2"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Lyrics and Biography"

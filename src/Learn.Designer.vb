@@ -57,8 +57,8 @@ Partial Class Learn
         'Learn
         '
         Me.ClientSize = New System.Drawing.Size(420, 360)
-        Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.RichTextBox1)
+        Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "Learn"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Learn karaoke timing"
