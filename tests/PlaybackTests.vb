@@ -59,6 +59,19 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
+    Public Sub PlayCheckedModeGoesOnToTheNextCheckedTrack()
+        Ui.Run(Sub()
+                   Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3", "c.mp3")
+                   main.DataGridView1.Item("playlist", 2).Value = True
+                   main.ToolStripComboBox1.SelectedItem = "Play Checked"
+                   main.ToolStripButton3_Click(Nothing, EventArgs.Empty)
+                   Ui.Wait(2800)
+                   Assert.Equal(2, main.DataGridView1.CurrentCell.RowIndex)
+                   Assert.EndsWith("c.mp3", Global.mp3player.Module1.TrackPlaying)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NextAndPreviousMoveThroughTheLibrary()
         Ui.Run(Sub()
                    Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3", "c.mp3")

@@ -88,6 +88,25 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
+    Public Sub PlaylistsAreListedAtTheNextStartAndPrinted()
+        Ui.Run(Sub()
+                   WithPlaylist()
+                   Global.mp3player.My.Forms.Form1 = Nothing
+                   Global.mp3player.Module1.VolumeCtl = New TrackBar
+                   Global.mp3player.Module1.MyProrgressBar = New ProgressBar
+                   Dim again As Form1 = Global.mp3player.My.Forms.Form1
+                   again.Show()
+                   Assert.Equal({"Rock"}, again.ListBox1.Items.Cast(Of String)())
+                   again.ListBox1.SelectedIndex = 0
+                   Assert.Equal(2, again.skillgrid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+                   Ui.Dialogs.Clear()
+                   again.PrintToolStripMenuItem1.PerformClick()
+                   Assert.Contains(Ui.Dialogs, Function(d) d.Contains("Page") AndAlso d.Contains("Close"))
+                   Assert.Contains("4 seconds", again.playtimelabel.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub InvalidOrDuplicateNamesAreRefused()
         Ui.Run(Sub()
                    Dim main As Form1 = WithPlaylist()
