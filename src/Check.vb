@@ -1,4 +1,4 @@
-﻿Public Class check
+Public Class check
     Public fileselected As Boolean
     Public path As String
     Public stopwaiting As Boolean

@@ -1,4 +1,4 @@
-﻿Imports System.IO
+Imports System.IO
 Imports System.Drawing.Drawing2D
 Imports System.ComponentModel
 Imports System.Security.Permissions

@@ -1,4 +1,4 @@
-﻿Imports System, System.Windows.Forms
+Imports System, System.Windows.Forms
 Imports System.Threading
 Imports System.Data.OleDb
 Imports System.Data.SqlClient

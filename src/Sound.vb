@@ -1,4 +1,4 @@
-﻿Imports Un4seen.Bass
+Imports Un4seen.Bass
 Imports Un4seen.Bass.Misc
 Imports Un4seen.Bass.AddOn.Enc
 Imports Un4seen.Bass.AddOn.Tags

@@ -1,4 +1,4 @@
-﻿Imports System.IO
+Imports System.IO
 Imports Microsoft.VisualBasic.FileIO
 Public Class backup
 
