@@ -21,10 +21,7 @@ Public Class Form2
     ''' <summary>The library row of the playing track, else the current row.</summary>
     Private Function TrackRow() As DataGridViewRow
         Dim grid As DataGridView = Form1.DataGridView1
-        For Each row As DataGridViewRow In grid.Rows
-            If TrackPlaying <> "" AndAlso row.Cells("filepath").Value & row.Cells("FilenameDataGridViewTextBoxColumn").Value = TrackPlaying Then Return row
-        Next
-        Return If(grid.CurrentCell Is Nothing, Nothing, grid.Rows(grid.CurrentCell.RowIndex))
+        Return If(PlayingRow(), If(grid.CurrentCell Is Nothing, Nothing, grid.Rows(grid.CurrentCell.RowIndex)))
     End Function
 
     Private Function TrackName() As String
@@ -44,8 +41,9 @@ Public Class Form2
 
     ''' <summary>Edits go back to the track's row, which SaveLibrary stores.</summary>
     Private Sub RichTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox1.TextChanged, RichTextBox2.TextChanged
+        If Not (RichTextBox1.Focused OrElse RichTextBox2.Focused) Then Exit Sub
         Dim row As DataGridViewRow = TrackRow()
-        If row Is Nothing OrElse Not (RichTextBox1.Focused OrElse RichTextBox2.Focused) Then Exit Sub
+        If row Is Nothing Then Exit Sub
         If sender Is RichTextBox1 Then
             savedlyrics = RichTextBox1.Text
             row.Cells("lyrics").Value = savedlyrics

@@ -29,16 +29,12 @@ Public Class Learn
     End Sub
 
     Public Sub SaveToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click
-        If TrackPlaying = "" OrElse times.Count = 0 Then Exit Sub
-        For Each row As DataGridViewRow In Form1.DataGridView1.Rows
-            If row.Cells("filepath").Value & row.Cells("FilenameDataGridViewTextBoxColumn").Value = TrackPlaying Then
-                row.Cells("lyrics").Value = RichTextBox1.Text
-                row.Cells("karaoketimes").Value = String.Join(vbCrLf, times.Select(Function(t) t.ToString("0.00", Globalization.CultureInfo.InvariantCulture)))
-                row.Cells("karaoke").Value = True
-                Form1.SaveLibrary()
-                ToolStripLabel1.Text = "Saved"
-                Exit For
-            End If
-        Next
+        Dim row As DataGridViewRow = PlayingRow()
+        If row Is Nothing OrElse times.Count = 0 Then Exit Sub
+        row.Cells("lyrics").Value = RichTextBox1.Text
+        row.Cells("karaoketimes").Value = String.Join(vbCrLf, times.Select(Function(t) t.ToString("0.00", Globalization.CultureInfo.InvariantCulture)))
+        row.Cells("karaoke").Value = True
+        Form1.SaveLibrary()
+        ToolStripLabel1.Text = "Saved"
     End Sub
 End Class

@@ -38,6 +38,13 @@ Module Module1
         End If
     End Sub
 
+    ''' <summary>The library row of the playing track; Nothing when none plays or it is not in
+    ''' the library.</summary>
+    Public Function PlayingRow() As DataGridViewRow
+        If TrackPlaying = "" Then Return Nothing
+        Return Form1.DataGridView1.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(row) row.Cells("filepath").Value & row.Cells("FilenameDataGridViewTextBoxColumn").Value = TrackPlaying)
+    End Function
+
     ''' <summary>Puts Sound's effect track bars back to their last values; their handlers set the
     ''' value labels.</summary>
     Public Sub Restore_Trackbars()

@@ -145,11 +145,19 @@ Public Module Program
         Global.mp3player.My.Settings.mp3path = If(musicFolder, folder)
         Global.mp3player.My.Settings.Save()
         Global.mp3player.My.MySettings.Default.Item("DataGridViewFormColumns") = Nothing
+        Dim main As Form1 = Reopen()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>Closes the main window and starts a new one, with the new volume and
+    ''' progress controls that a new start of the program has.</summary>
+    Public Function Reopen() As Form1
+        Global.mp3player.My.Forms.Form1 = Nothing
         Global.mp3player.Module1.VolumeCtl = New TrackBar
         Global.mp3player.Module1.MyProrgressBar = New ProgressBar
         Dim main As Form1 = Global.mp3player.My.Forms.Form1
         main.Show()
-        Application.DoEvents()
         Return main
     End Function
 

@@ -91,11 +91,7 @@ Public Class PlaylistTests
     Public Sub PlaylistsAreListedAtTheNextStartAndPrinted()
         Ui.Run(Sub()
                    WithPlaylist()
-                   Global.mp3player.My.Forms.Form1 = Nothing
-                   Global.mp3player.Module1.VolumeCtl = New TrackBar
-                   Global.mp3player.Module1.MyProrgressBar = New ProgressBar
-                   Dim again As Form1 = Global.mp3player.My.Forms.Form1
-                   again.Show()
+                   Dim again As Form1 = Program.Reopen()
                    Assert.Equal({"Rock"}, again.ListBox1.Items.Cast(Of String)())
                    again.ListBox1.SelectedIndex = 0
                    Assert.Equal(2, again.skillgrid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))

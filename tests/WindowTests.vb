@@ -94,11 +94,7 @@ Public Class WindowTests
                    Assert.Equal(40, Global.mp3player.My.Settings.volume)
                    Assert.Equal("Repeat", Global.mp3player.My.Settings.playmode)
 
-                   Global.mp3player.My.Forms.Form1 = Nothing
-                   Global.mp3player.Module1.VolumeCtl = New TrackBar
-                   Global.mp3player.Module1.MyProrgressBar = New ProgressBar
-                   Dim again As Form1 = Global.mp3player.My.Forms.Form1
-                   again.Show()
+                   Dim again As Form1 = Program.Reopen()
                    Assert.Equal(99, again.DataGridView1.Columns("bpm").Width)
                    Assert.False(again.DataGridView1.Columns("comment").Visible)
                    Assert.Equal(40, Global.mp3player.Module1.VolumeCtl.Value)

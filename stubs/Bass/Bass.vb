@@ -125,13 +125,17 @@ Namespace Global.Un4seen.Bass
             Return 0
         End Function
 
+        Private Shared Function NextHandle() As Integer
+            Return Threading.Interlocked.Increment(lastHandle)
+        End Function
+
         Friend Shared Function Add(ByVal chan As Channel) As Integer
+            Dim handle As Integer = NextHandle()
             SyncLock Channels
-                lastHandle += 1
-                Channels(lastHandle) = chan
-                lastError = BASSError.BASS_OK
-                Return lastHandle
+                Channels(handle) = chan
             End SyncLock
+            lastError = BASSError.BASS_OK
+            Return handle
         End Function
 
         Friend Shared Function ChannelOf(ByVal handle As Integer) As Channel
@@ -267,10 +271,7 @@ Namespace Global.Un4seen.Bass
         Public Shared Function BASS_ChannelSetFX(ByVal handle As Integer, ByVal type As BASSFXType, ByVal priority As Integer) As Integer
             Dim chan As Channel = ChannelOf(handle)
             If chan Is Nothing Then Return 0
-            Dim fx As Integer = Add(New Channel)
-            SyncLock Channels
-                Channels.Remove(fx)
-            End SyncLock
+            Dim fx As Integer = NextHandle()
             chan.Effects.Add(fx)
             Effects(fx) = Nothing
             Return fx
