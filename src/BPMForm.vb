@@ -36,13 +36,13 @@ Public Class BPMForm
     End Sub
 
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim grid As DataGridView = Form1.DataGridView1
-        If taps.Count < 2 OrElse grid.CurrentCell Is Nothing Then
+        Dim row As DataGridViewRow = PlayingRow()
+        If taps.Count < 2 OrElse row Is Nothing Then
             MsgBox("Tap to the beat of the track first.", MsgBoxStyle.Information, "No beat...")
             Exit Sub
         End If
         playingBPM = Beats()
-        grid.Item("bpm", grid.CurrentCell.RowIndex).Value = playingBPM
+        row.Cells("bpm").Value = playingBPM
         Form1.SaveLibrary()
         Close()
     End Sub

@@ -48,4 +48,8 @@ Public Class Convert
         Next
         Label4.Text = made & " of " & rows.Count & " tracks converted"
     End Sub
+
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Close()
+    End Sub
 End Class

@@ -500,6 +500,8 @@ nolibrary:
         oleDbConnection6.Dispose()
         Dim karlist As Integer
         Dim prevcheck As Integer
+        ' A library older than the cover column gets it first, so that the refill below works.
+        Add_Cover_Column()
 
         Try
             ' The dataset is filled again so the grid has the new columns before values are

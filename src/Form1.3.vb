@@ -234,6 +234,7 @@ Partial Public Class Form1
                 End If
             End If
             If trackprogressdislaytype = 4 Then displaytext = CType(myval, String) & "%"
+            DisplayTime2 = displaytext
             ToolTip1.SetToolTip(MyProrgressBar, DisplayTime & " > Cue " & displaytext)
         Else
             ToolTip1.SetToolTip(MyProrgressBar, "") ' remove tip

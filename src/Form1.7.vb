@@ -260,6 +260,7 @@ Partial Public Class Form1
         Try
             'save library
             Me.Validate()
+            DataGridView1.EndEdit()
             Me.Table1BindingSource.EndEdit()
             Me.Table1TableAdapter.Update(Me.MusicDataSet.Tables("table1"))
         Catch

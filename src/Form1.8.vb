@@ -70,7 +70,7 @@ Partial Public Class Form1
 
         Dim seqremIdx As Integer = 0
 
-        For i = 0 To skillgrid.SelectedRows.Count - 1   ' update the data sourc e before you delete the rows
+        For i = skillgrid.SelectedRows.Count - 1 To 0 Step -1   ' update the data sourc e before you delete the rows
             For Each q In MusicDataSet.Table2.Rows
                 ' Only records under the playlist name shown in ToolStripLabel2 are matched. The
                 ' first full match ends the scan, so each selected row removes one record.
@@ -130,7 +130,7 @@ Partial Public Class Form1
         ' A DataView skips rows marked deleted by default, so only the remaining tracks of this
         ' playlist are listed, ordered by sortorder.
         view = New DataView(MusicDataSet.Table2)
-        view.RowFilter = "ID = '" & ToolStripLabel2.Text & "'"
+        view.RowFilter = "ID = '" & Replace(ToolStripLabel2.Text, "'", "''") & "'"
         view.Sort = "sortorder"
 
         ' With no tracks left, renumbering is skipped, but the deletions are still saved below.

@@ -526,10 +526,10 @@ Partial Class Form1
         Me.skillgrid.RowHeadersVisible = False
         Me.skillgrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.Artist.HeaderText = "Artist"
-        Me.Artist.Name = "artist"
+        Me.Artist.Name = "Artist"
         Me.Artist.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.Title.HeaderText = "Title"
-        Me.Title.Name = "title"
+        Me.Title.Name = "Title"
         Me.Title.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.Path.HeaderText = "Path"
         Me.Path.Name = "path"

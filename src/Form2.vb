@@ -29,12 +29,20 @@ Public Class Form2
         Return If(row Is Nothing, "", row.Cells("ArtistDataGridViewTextBoxColumn").Value & " - " & row.Cells("TitleDataGridViewTextBoxColumn").Value)
     End Function
 
+    ''' <summary>The text of the track's cell; "" where it is empty.</summary>
+    Private Function TrackText(ByVal column As String) As String
+        Dim row As DataGridViewRow = TrackRow()
+        Return If(row Is Nothing, "", row.Cells(column).Value & "")
+    End Function
+
     Public Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+        savedlyrics = TrackText("lyrics")
         RichTextBox1.Text = savedlyrics
         ToolStripLabel1.Text = If(savedlyrics = "", "No lyrics for ", "Lyrics: ") & TrackName()
     End Sub
 
     Public Sub BioToolStripButtonGet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BioToolStripButtonGet.Click
+        savedbio = TrackText("bio")
         RichTextBox2.Text = savedbio
         BioToolStripLabel.Text = If(savedbio = "", "No biography for ", "Biography: ") & TrackName()
     End Sub

@@ -5,9 +5,12 @@
 ''' </summary>
 Public Class Learn
     Private ReadOnly times As New List(Of Double)
+    ''' <summary>The library row of the track that played when the window opened.</summary>
+    Private row As DataGridViewRow
 
     Private Sub Learn_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         times.Clear()
+        row = PlayingRow()
         RichTextBox1.ReadOnly = True
         ToolStripLabel1.Text = "0 of " & RichTextBox1.Lines.Length & " lines"
     End Sub
@@ -29,12 +32,15 @@ Public Class Learn
     End Sub
 
     Public Sub SaveToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click
-        Dim row As DataGridViewRow = PlayingRow()
         If row Is Nothing OrElse times.Count = 0 Then Exit Sub
         row.Cells("lyrics").Value = RichTextBox1.Text
         row.Cells("karaoketimes").Value = String.Join(vbCrLf, times.Select(Function(t) t.ToString("0.00", Globalization.CultureInfo.InvariantCulture)))
         row.Cells("karaoke").Value = True
         Form1.SaveLibrary()
         ToolStripLabel1.Text = "Saved"
+    End Sub
+
+    Private Sub Learn_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        Form2.LearnToolStripMenuItem.Checked = False
     End Sub
 End Class

@@ -647,8 +647,9 @@ Partial Public Class Sound
         End Try
     End Sub
 
-    ''' <summary>The effect handle on Stream of each effect that is on, by effect name.</summary>
-    Private ReadOnly effectHandles As New Dictionary(Of String, Integer)
+    ''' <summary>The effect handle on Stream of each effect that is on, by effect name; shared by
+    ''' every opening of the panel.</summary>
+    Private Shared ReadOnly effectHandles As New Dictionary(Of String, Integer)
 
     ''' <summary>Each effect track bar's value label and its text.</summary>
     Private Shared ReadOnly TrackbarLabels As String(,) = {{"echo_delay", "Label1", "Delay {0}ms"}, {"echo_wetdrymix", "Label2", "WetDry {0}%"},

@@ -190,6 +190,7 @@ Public Class backup
             Dim x As Integer
             ' Sorting by ID puts equal IDs next to each other, so comparing each ID only with the
             ' previous one adds each distinct ID to ListBox1 once.
+            Form1.ListBox1.Items.Clear()
             Dim plist As Object = New DataView(Form1.MusicDataSet.Tables("Table2"), "ID >='0'", "ID", DataViewRowState.CurrentRows)
 
             If plist.Count = 0 Then

@@ -49,8 +49,8 @@ Public Class Effect
             Form1.ToolStripButton4_Click(Nothing, Nothing)
         End If
         If Asc(e.KeyChar) = 117 Then
-            ' Volume is kept in the range 0 to 10. A step past either end is ignored.
-            If VolumeCtl.Value + 1 > 10 Then Exit Sub
+            ' Volume is kept in the range 0 to 100. A step past either end is ignored.
+            If VolumeCtl.Value + 1 > 100 Then Exit Sub
             VolumeCtl.Value = VolumeCtl.Value + 1
         End If
         If Asc(e.KeyChar) = 100 Then

@@ -12,8 +12,20 @@ Public Class sample_loop
         Get_BPM("sample_loop")
     End Sub
 
-    ''' <summary>Shows the BPM of the playing track, as its library row holds it.</summary>
+    ''' <summary>Shows the BPM of the playing track, as its library row holds it; where it holds
+    ''' none and the option to find it is on, finds it with Bass FX's BPM detection and keeps it
+    ''' in the row.</summary>
     Public Sub Get_BPM(ByVal caller As String)
+        Dim row As DataGridViewRow = PlayingRow()
+        If playingBPM = 0 AndAlso My.Settings.autoBPM AndAlso row IsNot Nothing Then
+            Dim decoding As Integer = Bass.BASS_StreamCreateFile(TrackPlaying, 0, 0, BASSFlag.BASS_STREAM_DECODE)
+            Dim seconds As Double = Bass.BASS_ChannelBytes2Seconds(decoding, Bass.BASS_ChannelGetLength(decoding))
+            playingBPM = Math.Max(0, CInt(AddOn.Fx.BassFx.BASS_FX_BPM_DecodeGet(decoding, 0, seconds, Utils.MakeLong(60, 180), AddOn.Fx.BASSFXBpm.BASS_FX_FREESOURCE, Nothing, IntPtr.Zero)))
+            If playingBPM > 0 Then
+                row.Cells("bpm").Value = playingBPM
+                Form1.SaveLibrary()
+            End If
+        End If
         Label1.Text = If(playingBPM > 0, playingBPM & " BPM", "BPM unknown, the loop is 2 seconds")
     End Sub
 

@@ -52,7 +52,7 @@ Namespace Global.DGVPrinterHelper
 
         Private Function Width(ByVal column As DataGridViewColumn) As Single
             Dim w As Single
-            Return If(ColumnWidths.TryGetValue(column.Name, w), w, column.Width)
+            Return If(ColumnWidths.TryGetValue(column.Name, w) AndAlso w > 0, w, column.Width)
         End Function
 
         Private Function Style(ByVal column As DataGridViewColumn) As DataGridViewCellStyle

@@ -8,6 +8,8 @@ Public Class DataGridViewAutoFilterColumnHeaderCell
     Private Const ButtonWidth As Integer = 14
     ''' <summary>The value shown, as text; Nothing shows all rows.</summary>
     Private selected As String
+    ''' <summary>The drop-down of the column's values.</summary>
+    Private menu As ContextMenuStrip
 
     Public Sub New(Optional ByVal oldHeaderCell As DataGridViewColumnHeaderCell = Nothing)
         If oldHeaderCell Is Nothing Then Exit Sub
@@ -24,11 +26,19 @@ Public Class DataGridViewAutoFilterColumnHeaderCell
         graphics.FillPolygon(If(selected Is Nothing, Brushes.Black, Brushes.Blue), {New Point(x, y), New Point(x + 8, y), New Point(x + 4, y + 4)})
     End Sub
 
-    Protected Overrides Sub OnMouseDown(ByVal e As DataGridViewCellMouseEventArgs)
-        MyBase.OnMouseDown(e)
+    ''' <summary>Listens to the grid's header clicks: Mono's grid does not call a header cell's own
+    ''' mouse handlers.</summary>
+    Protected Overrides Sub OnDataGridViewChanged()
+        MyBase.OnDataGridViewChanged()
+        If DataGridView IsNot Nothing Then AddHandler DataGridView.ColumnHeaderMouseClick, AddressOf HeaderClicked
+    End Sub
+
+    ''' <summary>A left click on this header's arrow drops down the column's values.</summary>
+    Private Sub HeaderClicked(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+        If DirectCast(sender, DataGridView).Columns(e.ColumnIndex).HeaderCell IsNot Me Then Exit Sub
         Dim bounds As Rectangle = DataGridView.GetCellDisplayRectangle(ColumnIndex, -1, False)
         If e.Button <> MouseButtons.Left OrElse e.X < bounds.Width - ButtonWidth Then Exit Sub
-        Dim menu As New ContextMenuStrip
+        menu = New ContextMenuStrip
         menu.Items.Add("(All)").Tag = Nothing
         For Each text As String In DistinctValues()
             menu.Items.Add(If(text = "", "(Blanks)", text)).Tag = text
@@ -50,7 +60,7 @@ Public Class DataGridViewAutoFilterColumnHeaderCell
 
     ''' <summary>Shows only the rows whose value is the chosen one, together with the other
     ''' columns' chosen values; Nothing shows all.</summary>
-    Friend Sub ApplyFilter(ByVal text As String)
+    Private Sub ApplyFilter(ByVal text As String)
         selected = text
         Dim parts As New List(Of String)
         For Each column As DataGridViewColumn In DataGridView.Columns
@@ -61,6 +71,7 @@ Public Class DataGridViewAutoFilterColumnHeaderCell
         Next
         Dim source As BindingSource = DirectCast(DataGridView.DataSource, BindingSource)
         source.Filter = String.Join(" AND ", parts.Select(Function(p) "(" & p & ")"))
+        ColumnsFilteredCount = parts.Count
         BindingDone(DataGridView)
     End Sub
 
@@ -88,6 +99,7 @@ Public Class DataGridViewAutoFilterColumnHeaderCell
             If cell IsNot Nothing Then cell.selected = Nothing
         Next
         source.RemoveFilter()
+        ColumnsFilteredCount = 0
         BindingDone(dataGridView)
     End Sub
 End Class

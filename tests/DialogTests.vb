@@ -123,6 +123,56 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub BpmIsStoredWithThePlayingTrackWhileAnotherIsSelected()
+        Ui.Run(Sub()
+                   Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3")
+                   main.ToolStripButton3_Click(Nothing, EventArgs.Empty)
+                   main.DataGridView1.CurrentCell = main.DataGridView1.Item("ArtistDataGridViewTextBoxColumn", 1)
+                   For Each answer As String In {"Tap", "Tap", "Save"}
+                       Ui.Answers.Enqueue(answer)
+                   Next
+                   Ui.CallPrivate(main, "ToolStripButton20_Click", Nothing, EventArgs.Empty)
+                   Assert.False(IsDBNull(main.DataGridView1.Item("bpm", 0).Value))
+                   Assert.True(IsDBNull(main.DataGridView1.Item("bpm", 1).Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticBpmFindsTheBeatOfAClickTrackAndTheLoopFollowsIt()
+        Dim music As String = IO.Path.Combine(IO.Path.GetTempPath(), "mp3player-music-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(music)
+        ' Eight seconds of 44.1 kHz mono with a 10 ms tone every half second: 120 BPM.
+        Dim wav As String = IO.Path.GetTempFileName()
+        Using w As New IO.BinaryWriter(IO.File.Create(wav))
+            w.Write("RIFF".ToCharArray()) : w.Write(36 + 705600) : w.Write("WAVEfmt ".ToCharArray()) : w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(1))
+            w.Write(44100) : w.Write(88200) : w.Write(CShort(2)) : w.Write(CShort(16)) : w.Write("data".ToCharArray()) : w.Write(705600)
+            For i As Integer = 0 To 352799
+                w.Write(CShort(If(i Mod 22050 < 441, 16000 * Math.Sin(i * 0.2), 0)))
+            Next
+        End Using
+        Process.Start("lame", "--quiet """ & wav & """ """ & IO.Path.Combine(music, "click.mp3") & """").WaitForExit()
+        Global.mp3player.My.Settings.autoBPM = True
+        Try
+            Ui.Run(Sub()
+                       Dim main As Form1 = Program.Start(music)
+                       Program.Scan(main)
+                       main.ToolStripButton3_Click(Nothing, EventArgs.Empty)
+                       Dim stored As New musicDataSet
+                       Call New musicDataSetTableAdapters.Table1TableAdapter().Fill(stored.Table1)
+                       Assert.InRange(CInt(stored.Table1.Rows(0)("bpm")), 119, 121)
+                       Ui.CallPrivate(main, "ToolStripMenuItem3_Click", Nothing, EventArgs.Empty)
+                       Dim looper As sample_loop = Global.mp3player.My.Forms.sample_loop
+                       looper.NumericUpDown1.Value = 2
+                       looper.Button3.PerformClick()
+                       Assert.InRange(looper.Timer1.Interval, 990, 1010)
+                       looper.Close()
+                   End Sub)
+        Finally
+            Global.mp3player.My.Settings.autoBPM = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SampleLoopReplaysAPartOfThePlayingTrack()
         Ui.Run(Sub()
                    Dim main As Form1 = Program.StartWithTracks("a.mp3")
@@ -156,6 +206,8 @@ Public Class DialogTests
                    Using copy As TagLib.File = TagLib.File.Create(IO.Path.Combine(Global.mp3player.My.Settings.mp3path, "a-64kbps.mp3"))
                        Assert.Equal(64, copy.Properties.AudioBitrate)
                    End Using
+                   converter.Button3.PerformClick()
+                   Assert.False(converter.Visible)
                End Sub)
     End Sub
 End Class

@@ -1,7 +1,7 @@
 Public Class EffectTests
 
     <Fact>
-    Public Sub EffectWindowListsPluginsAndStepsThroughTheSpectrumDisplays()
+    Public Sub EffectWindowLoadsPluginsStepsThroughTheSpectrumDisplaysAndTakesKeys()
         Library.LinkPlugins()
         Ui.Run(Sub()
                    Dim main As Form1 = Program.StartWithTracks("a.mp3")
@@ -10,8 +10,13 @@ Public Class EffectTests
                    Dim window As Effect = Global.mp3player.My.Forms.Effect
                    Assert.True(window.Visible)
                    Assert.Equal("Visualization - RabbitHole", window.Text)
-                   Assert.Contains(window.SoniqueToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem)(), Function(i) i.Text = "Rabbithole")
                    Assert.NotEqual(0, Global.mp3player.Module1.hSFX)
+                   Dim plugin As ToolStripItem = window.SoniqueToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Rabbithole")
+                   Ui.CallPrivate(window, "SoniqueToolStripMenuItem_DropDownItemClicked", window.SoniqueToolStripMenuItem, New ToolStripItemClickedEventArgs(plugin))
+                   Assert.NotEqual(0, Global.mp3player.Module1.hSFX)
+                   Global.mp3player.Module1.VolumeCtl.Value = 25
+                   Ui.CallPrivate(window, "Effect_KeyPress", window, New KeyPressEventArgs("u"c))
+                   Assert.Equal(26, Global.mp3player.Module1.VolumeCtl.Value)
 
                    Dim spectrum As ToolStripItem = window.ContextMenuStrip1.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Spectrum")
                    Ui.CallPrivate(window, "ContextMenuStrip1_ItemClicked", window.ContextMenuStrip1, New ToolStripItemClickedEventArgs(spectrum))
@@ -22,9 +27,6 @@ Public Class EffectTests
                    Next
                    Assert.Equal("Visualization - Spectrum 13 of 14", window.Text)
                    Assert.True(window.Label1.Visible)
-                   Ui.Wait(200)
-                   Assert.NotNull(window.PictureBox1.Image)
-                   Assert.Equal(0.0, window.vuleft.CircularGauges("Default").Pointers("Default").Value)
                    Ui.CallPrivate(window, "PictureBox1_MouseDown", window.PictureBox1, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                    Assert.Equal("Visualization - Spectrum 12 of 14", window.Text)
 

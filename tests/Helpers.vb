@@ -16,6 +16,8 @@ Public Module Ui
     ''' <summary>What to answer the next dialogs with: the text of a button to press, after
     ''' "text|" has been typed into the dialog's text box (a file dialog's file name).</summary>
     Public ReadOnly Answers As New Queue(Of String)
+    ''' <summary>Looks at each modal dialog before it is answered or closed.</summary>
+    Public Inspect As Action(Of Form)
 
     Private Function StartWorker() As Thread
         Dim t As New Thread(Sub()
@@ -41,6 +43,7 @@ Public Module Ui
                          Catch ex As Exception
                              failure = ex
                          Finally
+                             Inspect = Nothing
                              Global.mp3player.My.Forms.Form1 = Nothing
                              closer.Dispose()
                              done.Set()
@@ -56,6 +59,7 @@ Public Module Ui
             If f.Modal Then
                 Dim message As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 Dialogs.Add(f.Text & ": " & If(message Is Nothing, String.Join(" ", AllControls(f).Select(Function(c) c.Text)), CStr(message.GetValue(f))))
+                If Inspect IsNot Nothing Then Inspect(f)
                 If Answers.Count > 0 Then
                     Dim answer As String = Answers.Dequeue()
                     If answer.Contains("|") Then
@@ -78,6 +82,14 @@ Public Module Ui
     Private Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
+
+    ''' <summary>A left mouse click at the point of the control.</summary>
+    Public Sub Click(ByVal control As Control, ByVal x As Integer, ByVal y As Integer)
+        Dim press As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
+        For Each handler As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            CallPrivate(control, handler, press)
+        Next
+    End Sub
 
     ''' <summary>Lets the program's timers and events run for the given time.</summary>
     Public Sub Wait(ByVal milliseconds As Integer)

@@ -4,10 +4,10 @@ Public Class LyricsTests
 
     Private Const Lyrics As String = "My my" & vbLf & "At Waterloo" & vbLf & "Napoleon did surrender"
 
-    ''' <summary>A playing track with lyrics, karaoke times and a biography, and the lyrics view
-    ''' opened with the L key.</summary>
+    ''' <summary>A playing track with lyrics, karaoke times and a biography, then one without, and
+    ''' the lyrics view opened with the L key.</summary>
     Private Shared Function PlayingWithLyrics() As Form1
-        Dim main As Form1 = Program.StartWithTracks("a.mp3")
+        Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3")
         main.DataGridView1.Item("lyrics", 0).Value = Lyrics
         main.DataGridView1.Item("bio", 0).Value = "A Swedish group."
         main.DataGridView1.Item("karaoketimes", 0).Value = "0.00" & vbCrLf & "0.60" & vbCrLf & "1.20"
@@ -31,6 +31,19 @@ Public Class LyricsTests
                    Assert.Equal("Lyrics: Abba - Waterloo", view.ToolStripLabel1.Text)
                    Ui.CallPrivate(main, "DataGridView1_KeyPress", main.DataGridView1, New KeyPressEventArgs("l"c))
                    Assert.True(main.SplitContainer1.Panel2.Controls.Contains(main.DataGridView1))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ViewShowsNoLyricsForATrackWithoutThemAfterOneWithThem()
+        Ui.Run(Sub()
+                   Dim main As Form1 = PlayingWithLyrics()
+                   main.ToolStripButton2_Click(Nothing, EventArgs.Empty)
+                   Dim view As Form2 = Global.mp3player.My.Forms.Form2
+                   view.ToolStripButton1_Click(Nothing, EventArgs.Empty)
+                   view.BioToolStripButtonGet_Click(Nothing, EventArgs.Empty)
+                   Assert.Equal("", view.RichTextBox1.Text & view.RichTextBox2.Text)
+                   Assert.Equal("No lyrics for Abba - Waterloo", view.ToolStripLabel1.Text)
                End Sub)
     End Sub
 
@@ -85,6 +98,22 @@ Public Class LyricsTests
     End Sub
 
     <Fact>
+    Public Sub AutomaticKaraokeStartsWhenTheTrackChanges()
+        Global.mp3player.My.Settings.autoplaykaraoke = True
+        Try
+            Ui.Run(Sub()
+                       Dim main As Form1 = PlayingWithLyrics()
+                       main.ToolStripButton2_Click(Nothing, EventArgs.Empty)
+                       Dim view As Form2 = Global.mp3player.My.Forms.Form2
+                       Assert.True(view.KaraokeToolStripMenuItem.Checked)
+                       Assert.Equal("Lyrics Karaoke - Enabled", view.Label16.Text)
+                   End Sub)
+        Finally
+            Global.mp3player.My.Settings.autoplaykaraoke = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AutoScrollAndFullScreen()
         Ui.Run(Sub()
                    Dim main As Form1 = PlayingWithLyrics()
@@ -118,5 +147,33 @@ Public Class LyricsTests
         Assert.Equal(2, times.Length)
         Assert.InRange(Double.Parse(times(1), Globalization.CultureInfo.InvariantCulture) - Double.Parse(times(0), Globalization.CultureInfo.InvariantCulture), 0.4, 0.8)
         Assert.True(CBool(stored.Table1.Rows(0)("karaoke")))
+    End Sub
+
+    <Fact>
+    Public Sub LearnSavesToItsOwnTrackWhenPlayNextMovesOn()
+        Ui.Run(Sub()
+                   Dim main As Form1 = PlayingWithLyrics()
+                   main.ToolStripComboBox1.SelectedItem = "Play Next"
+                   Global.mp3player.My.Forms.Form2.LearnToolStripMenuItem.PerformClick()
+                   Global.mp3player.My.Forms.Learn.MarkToolStripButton.PerformClick()
+                   Ui.Wait(2800)
+                   Assert.EndsWith("b.mp3", Global.mp3player.Module1.TrackPlaying)
+                   Assert.True(CBool(main.DataGridView1.Item("karaoke", 0).Value))
+                   Assert.True(IsDBNull(main.DataGridView1.Item("lyrics", 1).Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingLearnKeepsTheLyricsAtTheTracksEnd()
+        Ui.Run(Sub()
+                   Dim main As Form1 = PlayingWithLyrics()
+                   main.ToolStripComboBox1.SelectedItem = "Play Once"
+                   Dim view As Form2 = Global.mp3player.My.Forms.Form2
+                   view.LearnToolStripMenuItem.PerformClick()
+                   Global.mp3player.My.Forms.Learn.Close()
+                   view.RichTextBox1.Focus()
+                   Ui.Wait(2800)
+                   Assert.Equal(Lyrics, main.DataGridView1.Item("lyrics", 0).Value)
+               End Sub)
     End Sub
 End Class

@@ -12,6 +12,12 @@ Public Class MaintenanceTests
         Return main
     End Function
 
+    ''' <summary>Opens Options from the toolbar and presses one of its buttons.</summary>
+    Private Shared Sub FromOptions(ByVal main As Form1, ByVal button As String)
+        Ui.Answers.Enqueue(button)
+        Ui.CallPrivate(main, "ToolStripButton12_Click", Nothing, EventArgs.Empty)
+    End Sub
+
     <Fact>
     Public Sub BackupRestoreAndDeleteABackup()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "mp3player-backup-" & Guid.NewGuid().ToString("N"))
@@ -21,9 +27,13 @@ Public Class MaintenanceTests
         Try
             Ui.Run(Sub()
                        Dim main As Form1 = StartAtProgramFolder("a.mp3", "b.mp3")
+                       main.TextBox1.Text = "party"
+                       Ui.CallPrivate(main, "Button1_Click", Nothing, EventArgs.Empty)
+                       main.DataGridView1.Item("playlist", 0).Value = True
+                       Ui.CallPrivate(main, "ToolStripButton17_Click", Nothing, EventArgs.Empty)
+                       FromOptions(main, "Backup...")
                        Ui.Answers.Enqueue("OK")
                        Ui.Answers.Enqueue("OK")
-                       Global.mp3player.My.Forms.backup.Show()
                        Global.mp3player.My.Forms.backup.Button1.PerformClick()
                        Dim saved As String = IO.Directory.GetFiles(folder, "*.mlp").Single()
                        Assert.Equal("Jazz|Rock" & vbCrLf, IO.File.ReadAllText(IO.Path.ChangeExtension(saved, "mlg")))
@@ -34,17 +44,18 @@ Public Class MaintenanceTests
                        Assert.Equal(1, main.DataGridView1.RowCount)
 
                        Global.mp3player.My.Settings.mygenres = New Specialized.StringCollection
+                       FromOptions(main, "Backup...")
                        For Each answer As String In {"OK", saved & "|Open", "No"}
                            Ui.Answers.Enqueue(answer)
                        Next
-                       Global.mp3player.My.Forms.backup.Show()
                        Global.mp3player.My.Forms.backup.Button2.PerformClick()
                        Assert.Equal(2, main.DataGridView1.RowCount)
+                       Assert.Equal({"Party"}, main.ListBox1.Items.Cast(Of String)())
                        Assert.Equal({"Jazz", "Rock"}, Global.mp3player.My.Settings.mygenres.Cast(Of String)())
 
+                       FromOptions(main, "Backup...")
                        Ui.Answers.Enqueue(saved & "|Open")
                        Ui.Answers.Enqueue("OK")
-                       Global.mp3player.My.Forms.backup.Show()
                        Global.mp3player.My.Forms.backup.Button3.PerformClick()
                        Assert.Empty(IO.Directory.GetFiles(folder))
                    End Sub)
@@ -61,8 +72,8 @@ Public Class MaintenanceTests
                    IO.Directory.CreateDirectory(moved)
                    Dim old As String = main.DataGridView1.Item("filepath", 0).Value & "a.mp3"
                    IO.File.Move(old, IO.Path.Combine(moved, "a.mp3"))
+                   FromOptions(main, "Check library...")
                    Dim checker As check = Global.mp3player.My.Forms.check
-                   checker.Show()
                    Dim pressFind As New Timer With {.Interval = 200}
                    AddHandler pressFind.Tick, Sub()
                                                   If checker.Button4.Visible Then

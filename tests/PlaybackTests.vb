@@ -47,7 +47,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub PlayOnceModeStopsAtTheEnd()
+    Public Sub PlayOnceModeStopsAtTheEndAndRepeatPlaysTheTrackAgain()
         Ui.Run(Sub()
                    Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3")
                    main.ToolStripComboBox1.SelectedItem = "Play Once"
@@ -55,6 +55,12 @@ Public Class PlaybackTests
                    Ui.Wait(2800)
                    Assert.Equal(0, main.DataGridView1.CurrentCell.RowIndex)
                    Assert.Equal("Play", main.ToolStripButton3.Text)
+                   main.ToolStripComboBox1.SelectedItem = "Repeat"
+                   main.ToolStripButton3_Click(Nothing, EventArgs.Empty)
+                   Ui.Wait(2800)
+                   Assert.Equal(0, main.DataGridView1.CurrentCell.RowIndex)
+                   Assert.Equal("Stop", main.ToolStripButton3.Text)
+                   Assert.InRange(Position(), 1, 176400)
                End Sub)
     End Sub
 
@@ -80,9 +86,55 @@ Public Class PlaybackTests
                    Assert.Equal(1, main.DataGridView1.CurrentCell.RowIndex)
                    Assert.EndsWith("b.mp3", Global.mp3player.Module1.TrackPlaying)
                    main.ToolStripButton4_Click(Nothing, EventArgs.Empty)
-                   Assert.EndsWith(".mp3", Global.mp3player.Module1.TrackPlaying)
+                   Assert.EndsWith("a.mp3", Global.mp3player.Module1.TrackPlaying)
                    Assert.Equal("Stop", main.ToolStripButton3.Text)
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PreviousWithRewindOnStartsThePlayingTrackAgain()
+        Global.mp3player.My.Settings.rewind = True
+        Try
+            Ui.Run(Sub()
+                       Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3")
+                       main.ToolStripButton3_Click(Nothing, EventArgs.Empty)
+                       Ui.Wait(500)
+                       main.ToolStripButton4_Click(Nothing, EventArgs.Empty)
+                       Assert.EndsWith("a.mp3", Global.mp3player.Module1.TrackPlaying)
+                       Assert.InRange(Position(), 0, 176400 * 0.2)
+                   End Sub)
+        Finally
+            Global.mp3player.My.Settings.rewind = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickDoesTheChosenAction()
+        Ui.Run(Sub()
+                   Dim main As Form1 = Program.StartWithTracks("a.mp3")
+                   Dim cell As New DataGridViewCellEventArgs(0, 0)
+                   Ui.CallPrivate(main, "DataGridView1_CellContentDoubleClick", main.DataGridView1, cell)
+                   Assert.Equal("Stop", main.ToolStripButton3.Text)
+                   Global.mp3player.My.Settings.DClickAction = "Open Lyrics"
+                   Ui.CallPrivate(main, "DataGridView1_CellContentDoubleClick", main.DataGridView1, cell)
+                   Global.mp3player.My.Settings.DClickAction = "Play Track"
+                   Assert.True(main.SplitContainer1.Panel2.Controls.Contains(Global.mp3player.My.Forms.Form2))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PlayedTrackIsUncheckedWhenThatOptionIsOn()
+        Global.mp3player.My.Settings.uncheckwhenplayed = True
+        Try
+            Ui.Run(Sub()
+                       Dim main As Form1 = Program.StartWithTracks("a.mp3")
+                       main.DataGridView1.Item("playlist", 0).Value = True
+                       main.ToolStripButton3_Click(Nothing, EventArgs.Empty)
+                       Assert.False(CBool(main.DataGridView1.Item("playlist", 0).Value))
+                   End Sub)
+        Finally
+            Global.mp3player.My.Settings.uncheckwhenplayed = False
+        End Try
     End Sub
 
     <Fact>
@@ -91,6 +143,10 @@ Public Class PlaybackTests
                    Dim main As Form1 = Program.StartWithTracks("a.mp3")
                    main.ToolStripButton3_Click(Nothing, EventArgs.Empty)
                    Dim bar As ProgressBar = Global.mp3player.Module1.MyProrgressBar
+                   Global.mp3player.Module1.trackprogressdislaytype = 1
+                   main.MyProrgressBar_mousemove(bar, New MouseEventArgs(MouseButtons.None, 0, bar.Width \ 2, 1, 0))
+                   Ui.Wait(600)
+                   Assert.EndsWith(" > Cue 00:01", main.ToolTip1.GetToolTip(bar))
                    main.MyProrgressBar_mousedown(bar, New MouseEventArgs(MouseButtons.Left, 1, bar.Width \ 2, 1, 0))
                    Assert.InRange(Position(), 176400 * 0.9, 176400 * 1.2)
                    Global.mp3player.Module1.VolumeCtl.Value = 60

@@ -1,11 +1,11 @@
 Public Class PlaylistTests
 
-    ''' <summary>A library of three tracks with the playlist panel open and a playlist "Rock" of
+    ''' <summary>A library of three tracks with the playlist panel open and a playlist ("Rock") of
     ''' the first two, checked and added with the playlist's add button.</summary>
-    Private Shared Function WithPlaylist() As Form1
+    Private Shared Function WithPlaylist(Optional ByVal name As String = "rock") As Form1
         Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3", "c.mp3")
         Ui.CallPrivate(main, "ToolStripButton11_Click", Nothing, EventArgs.Empty)
-        main.TextBox1.Text = "rock"
+        main.TextBox1.Text = name
         Ui.CallPrivate(main, "Button1_Click", Nothing, EventArgs.Empty)
         main.DataGridView1.Item("playlist", 0).Value = True
         main.DataGridView1.Item("playlist", 1).Value = True
@@ -34,14 +34,27 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub RemoveSelectedTrackFromPlaylist()
+    Public Sub RemoveSelectedTrackFromAPlaylistNamedWithAnApostrophe()
         Ui.Run(Sub()
-                   Dim main As Form1 = WithPlaylist()
+                   Dim main As Form1 = WithPlaylist("rock'n roll")
                    main.skillgrid.ClearSelection()
                    main.skillgrid.Rows(0).Selected = True
                    Ui.CallPrivate(main, "ToolStripButton14_Click", Nothing, EventArgs.Empty)
                    Assert.Equal({"b.mp3"}, Stored().Select(Function(r) CStr(r("filename"))))
                    Assert.StartsWith("1 tracks", main.playtimelabel.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveTwoSelectedTracksThenClosePlaylists()
+        Ui.Run(Sub()
+                   Dim main As Form1 = WithPlaylist()
+                   main.skillgrid.Rows(0).Selected = True
+                   main.skillgrid.Rows(1).Selected = True
+                   Ui.CallPrivate(main, "ToolStripButton14_Click", Nothing, EventArgs.Empty)
+                   Assert.Empty(Stored())
+                   main.ClosePlaylistToolStripMenuItem.PerformClick()
+                   Assert.True(main.SplitContainer1.Panel1Collapsed)
                End Sub)
     End Sub
 
@@ -96,8 +109,16 @@ Public Class PlaylistTests
                    again.ListBox1.SelectedIndex = 0
                    Assert.Equal(2, again.skillgrid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
                    Ui.Dialogs.Clear()
+                   Dim widths, columns As IEnumerable(Of String)
+                   Ui.Inspect = Sub(preview)
+                                    Dim document As Object = DirectCast(preview, PrintPreviewDialog).Document
+                                    Dim printer As Object = DirectCast(document.GetType().GetField("PrintPage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(document), [Delegate]).Target
+                                    widths = DirectCast(printer, Global.DGVPrinterHelper.DGVPrinter).ColumnWidths.Keys.ToList()
+                                    columns = again.skillgrid.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Name).ToList()
+                                End Sub
                    again.PrintToolStripMenuItem1.PerformClick()
                    Assert.Contains(Ui.Dialogs, Function(d) d.Contains("Page") AndAlso d.Contains("Close"))
+                   Assert.Subset(columns.ToHashSet(), widths.ToHashSet())
                    Assert.Contains("4 seconds", again.playtimelabel.Text)
                End Sub)
     End Sub

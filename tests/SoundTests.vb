@@ -74,7 +74,7 @@ Public Class SoundTests
         Ui.Run(Sub()
                    PlayingWithPanel()
                    Dim sound As Sound = Global.mp3player.My.Forms.Sound
-                   Dim effects = CType(GetType(Sound).GetField("effectHandles", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(sound), Dictionary(Of String, Integer))
+                   Dim effects = CType(GetType(Sound).GetField("effectHandles", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), Dictionary(Of String, Integer))
                    sound.CheckBox1.Checked = True
                    sound.echo_delay.Value = 300
                    Assert.True(Global.mp3player.Module1.echoON)
@@ -96,21 +96,57 @@ Public Class SoundTests
     End Sub
 
     <Fact>
+    Public Sub ReopenedPanelPutsEachEffectOnTheTrackOnce()
+        Ui.Run(Sub()
+                   Dim main As Form1 = PlayingWithPanel()
+                   Global.mp3player.My.Forms.Sound.CheckBox1.Checked = True
+                   Global.mp3player.My.Forms.Sound.CheckBox2.Checked = True
+                   Ui.CallPrivate(main, "ToolStripButton23_Click", Nothing, EventArgs.Empty)
+                   Ui.CallPrivate(main, "ToolStripButton23_Click", Nothing, EventArgs.Empty)
+                   Global.mp3player.My.Forms.Sound.CheckBox2.Checked = False
+                   Dim effects = CType(GetType(Sound).GetField("effectHandles", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), Dictionary(Of String, Integer))
+                   Assert.False(effects.ContainsKey("reverb"))
+                   Assert.Equal(effects.Values.OrderBy(Function(h) h), Bass.ChannelOf(Global.mp3player.Module1.Stream).Effects.Except(Global.mp3player.Module1.EQHandle).OrderBy(Function(h) h))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SoundPanelKeysWorkThePlayer()
+        Ui.Run(Sub()
+                   Dim main As Form1 = PlayingWithPanel()
+                   Dim sound As Sound = Global.mp3player.My.Forms.Sound
+                   Global.mp3player.Module1.VolumeCtl.Value = 50
+                   Ui.CallPrivate(sound, "Sound_KeyPress", sound, New KeyPressEventArgs("u"c))
+                   Assert.Equal(55, Global.mp3player.Module1.VolumeCtl.Value)
+                   Ui.CallPrivate(sound, "Sound_KeyPress", sound, New KeyPressEventArgs("a"c))
+                   Assert.Equal("Resume", main.ToolStripButton3.Text)
+                   Ui.CallPrivate(sound, "Sound_KeyPress", sound, New KeyPressEventArgs("s"c))
+                   Assert.Equal("Stop", main.ToolStripButton3.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RecordingEndsAsANewLibraryTrack()
         Library.LinkEncoder()
         Ui.Run(Sub()
                    Dim main As Form1 = PlayingWithPanel()
                    Dim sound As Sound = Global.mp3player.My.Forms.Sound
                    sound.CheckBox10.Checked = False
+                   sound.CheckBox5.Checked = False
                    sound.Button3_Click(Nothing, EventArgs.Empty)
                    Assert.Equal("RECORDING", Global.mp3player.Module1.RecordingStatus)
+                   Ui.Wait(1000)
+                   sound.Button2_Click(Nothing, EventArgs.Empty)
+                   Assert.Equal("PAUSED", Global.mp3player.Module1.RecordingStatus)
                    Ui.Wait(1500)
+                   sound.Button2_Click(Nothing, EventArgs.Empty)
+                   Ui.Wait(1000)
                    sound.Button3_Click(Nothing, EventArgs.Empty)
                    Assert.Equal("STOPPED", Global.mp3player.Module1.RecordingStatus)
                    Assert.Equal("Recording Added to Library", sound.Label15.Text)
                    Dim recorded As DataRow = main.MusicDataSet.Table1.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("filename")).StartsWith("MP3LibraryPlayerRecording"))
                    Using file As TagLib.File = TagLib.File.Create(CStr(recorded("filepath")) & CStr(recorded("filename")))
-                       Assert.InRange(file.Properties.Duration.TotalSeconds, 1.0, 3.0)
+                       Assert.InRange(file.Properties.Duration.TotalSeconds, 1.5, 2.8)
                    End Using
                End Sub)
     End Sub

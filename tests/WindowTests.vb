@@ -48,20 +48,33 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub OpenContainingFolderStartsExplorerOnTheFile()
+    Public Sub RefreshKeepsABoxTickedWithTheMouse()
+        Ui.Run(Sub()
+                   Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3")
+                   Dim box As Rectangle = main.DataGridView1.GetCellDisplayRectangle(main.DataGridView1.Columns("playlist").Index, 1, False)
+                   Ui.Click(main.DataGridView1, box.X + box.Width \ 2, box.Y + box.Height \ 2)
+                   Ui.CallPrivate(main, "ToolStripButton18_Click", Nothing, EventArgs.Empty)
+                   Assert.Equal(2, main.DataGridView1.RowCount)
+                   Assert.True(CBool(main.DataGridView1.Item("playlist", 1).Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenContainingFolderOpensTheFilesFolderThroughExplorer()
         Dim bin As String = IO.Path.Combine(IO.Path.GetTempPath(), "mp3player-bin-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(bin)
         Dim log As String = IO.Path.Combine(bin, "log")
-        IO.File.WriteAllText(IO.Path.Combine(bin, "explorer"), "#!/bin/sh" & vbLf & "echo ""$@"" > " & log & vbLf)
-        Process.Start("chmod", "+x " & IO.Path.Combine(bin, "explorer")).WaitForExit()
+        IO.File.WriteAllText(IO.Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > " & log & vbLf)
+        Process.Start("chmod", "+x " & IO.Path.Combine(bin, "xdg-open")).WaitForExit()
+        Dim stubs As String = IO.Path.GetFullPath(IO.Path.Combine(Library.DataFolder, "..", "..", "..", "..", "..", "stubs", "bin"))
         Dim path As String = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", bin & ":" & path)
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & stubs & ":" & path)
         Try
             Ui.Run(Sub()
                        Dim main As Form1 = Program.StartWithTracks("a.mp3")
                        Ui.CallPrivate(main, "OpenContainingFolderToolStripMenuItem_Click", Nothing, EventArgs.Empty)
                        Ui.Wait(1000)
-                       Assert.Equal("/select," & main.DataGridView1.Item("filepath", 0).Value & "a.mp3", IO.File.ReadAllText(log).Trim())
+                       Assert.Equal(main.DataGridView1.Item("filepath", 0).Value.ToString().TrimEnd("/"c), IO.File.ReadAllText(log).Trim())
                    End Sub)
         Finally
             Environment.SetEnvironmentVariable("PATH", path)
@@ -99,6 +112,22 @@ Public Class WindowTests
                    Assert.False(again.DataGridView1.Columns("comment").Visible)
                    Assert.Equal(40, Global.mp3player.Module1.VolumeCtl.Value)
                    Assert.Equal("Repeat", again.ToolStripComboBox1.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WindowBoundsComeBackAtTheNextStart()
+        Ui.Run(Sub()
+                   Try
+                       Dim main As Form1 = Program.StartWithTracks("a.mp3")
+                       main.Bounds = New Rectangle(20, 10, 600, 440)
+                       main.Close()
+                       Ui.CallPrivate(Global.mp3player.My.MyProject.Application, "OnShutdown")
+                       Global.mp3player.My.Settings.Reload()
+                       Assert.Equal(New Rectangle(20, 10, 600, 440), Program.Reopen().Bounds)
+                   Finally
+                       Global.mp3player.My.Settings.Reset()
+                   End Try
                End Sub)
     End Sub
 

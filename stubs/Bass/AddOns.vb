@@ -4,12 +4,61 @@
 ' stand-ins that give handles and blank images.
 
 Namespace Global.Un4seen.Bass.AddOn.Fx
+    <Flags()> Public Enum BASSFXBpm
+        BASS_FX_FREESOURCE = &H10000
+    End Enum
+
     Public NotInheritable Class BassFx
         ''' <summary>A tempo stream playing its source's length; FREESOURCE frees the source with it.</summary>
         Public Shared Function BASS_FX_TempoCreate(ByVal channel As Integer, ByVal flags As BASSFlag) As Integer
             Dim source As Channel = Bass.ChannelOf(channel)
             If source Is Nothing Then Return 0
             Return Bass.Add(New Channel With {.Length = source.Length, .Source = source, .Flags = flags})
+        End Function
+
+        ''' <summary>The beats per minute of a decoding stream's file between the two times: the file
+        ''' is decoded with lame, and the beat is the period, between the low and high word of
+        ''' minMaxBPM, at which the rises of the sound's energy in 5 ms frames repeat most strongly.
+        ''' -1 when the file cannot be decoded.</summary>
+        Public Shared Function BASS_FX_BPM_DecodeGet(ByVal channel As Integer, ByVal startSec As Double, ByVal endSec As Double, ByVal minMaxBPM As Integer, ByVal flags As BASSFXBpm, ByVal proc As Object, ByVal user As IntPtr) As Single
+            Dim source As Channel = Bass.ChannelOf(channel)
+            If source Is Nothing Then Return -1
+            Dim info As New Diagnostics.ProcessStartInfo("lame", "--decode --quiet """ & source.File & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            Dim rises As New List(Of Double)
+            Dim framesPerSecond As Double
+            Using decoder As Diagnostics.Process = Diagnostics.Process.Start(info)
+                Dim wav As New IO.BinaryReader(decoder.StandardOutput.BaseStream)
+                Dim header As Byte() = wav.ReadBytes(44)
+                If header.Length < 44 Then Return Bass.Fail(BASSError.BASS_ERROR_FILEFORM) - 1
+                Dim rate As Integer = BitConverter.ToInt32(header, 24)
+                framesPerSecond = rate / (rate \ 200)
+                Dim size As Integer = (rate \ 200) * BitConverter.ToInt16(header, 22) * 2
+                Dim frame As Byte() = wav.ReadBytes(size)
+                Dim index As Integer, previous As Double
+                While frame.Length = size
+                    Dim energy As Double = 0
+                    For i As Integer = 0 To frame.Length - 2 Step 2
+                        energy += CDbl(BitConverter.ToInt16(frame, i)) ^ 2
+                    Next
+                    If index >= startSec * framesPerSecond AndAlso index < endSec * framesPerSecond Then rises.Add(Math.Max(0, energy - previous))
+                    previous = energy
+                    index += 1
+                    frame = wav.ReadBytes(size)
+                End While
+                decoder.WaitForExit()
+            End Using
+            If (flags And BASSFXBpm.BASS_FX_FREESOURCE) <> 0 Then Bass.BASS_StreamFree(channel)
+            Dim strength As Func(Of Integer, Double) = Function(lag) Enumerable.Range(0, Math.Max(0, rises.Count - lag)).Sum(Function(i) rises(i) * rises(i + lag))
+            Dim best As Double = 0, bestLag As Integer = 0
+            For lag As Integer = CInt(Math.Floor(60 * framesPerSecond / Utils.HighWord32(minMaxBPM))) To CInt(Math.Ceiling(60 * framesPerSecond / Utils.LowWord32(minMaxBPM)))
+                Dim s As Double = strength(lag)
+                If s > best Then best = s : bestLag = lag
+            Next
+            If bestLag = 0 Then Return 0
+            ' The strengths beside the peak place the period between whole frames.
+            Dim before As Double = strength(bestLag - 1), after As Double = strength(bestLag + 1)
+            Dim curve As Double = before - 2 * best + after
+            Return CSng(60 * framesPerSecond / (bestLag + If(curve = 0, 0, (before - after) / (2 * curve))))
         End Function
     End Class
 End Namespace
@@ -145,7 +194,10 @@ Namespace Global.Un4seen.Bass.AddOn.Sfx
         Private Shared lastPlugin As Integer
 
         Public Shared Function BASS_SFX_PluginCreate(ByVal file As String, ByVal hWnd As IntPtr, ByVal width As Integer, ByVal height As Integer, ByVal flags As Integer) As Integer
-            If Not IO.File.Exists(file) Then Return 0
+            ' The file's name is matched whatever its case, as on Windows.
+            Dim path As String = file.Replace("\"c, IO.Path.DirectorySeparatorChar)
+            Dim folder As String = IO.Path.GetDirectoryName(path)
+            If Not IO.Directory.Exists(folder) OrElse Not IO.Directory.GetFiles(folder).Any(Function(f) String.Equals(f, path, StringComparison.OrdinalIgnoreCase)) Then Return 0
             lastPlugin += 1
             Return lastPlugin
         End Function

@@ -77,6 +77,7 @@ Namespace Global.Un4seen.Bass
     ''' <summary>A channel: a file stream, a split or tempo stream on a source, or a recording.</summary>
     Friend Class Channel
         Public Length As Long
+        Public File As String
         Public Source As Channel
         Public Flags As BASSFlag
         Public State As BASSActive = BASSActive.BASS_ACTIVE_STOPPED
@@ -185,7 +186,7 @@ Namespace Global.Un4seen.Bass
                 Return Fail(BASSError.BASS_ERROR_FILEFORM)
             End Try
             If seconds <= 0 Then Return Fail(BASSError.BASS_ERROR_FILEFORM)
-            Return Add(New Channel With {.Length = CLng(seconds * 44100) * 4, .Flags = flags})
+            Return Add(New Channel With {.Length = CLng(seconds * 44100) * 4, .File = file, .Flags = flags})
         End Function
 
         Public Shared Function BASS_StreamFree(ByVal handle As Integer) As Boolean
@@ -363,6 +364,10 @@ Namespace Global.Un4seen.Bass
 
         Public Shared Function HighWord32(ByVal dword As Integer) As Integer
             Return (dword >> 16) And &HFFFF
+        End Function
+
+        Public Shared Function MakeLong(ByVal lowWord As Integer, ByVal highWord As Integer) As Integer
+            Return (highWord << 16) Or (lowWord And &HFFFF)
         End Function
     End Class
 
