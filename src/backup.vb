@@ -188,9 +188,9 @@ Public Class backup
             Dim ps As String = ""
 
             Dim x As Integer
+            Form1.ListBox1.Items.Clear()
             ' Sorting by ID puts equal IDs next to each other, so comparing each ID only with the
             ' previous one adds each distinct ID to ListBox1 once.
-            Form1.ListBox1.Items.Clear()
             Dim plist As Object = New DataView(Form1.MusicDataSet.Tables("Table2"), "ID >='0'", "ID", DataViewRowState.CurrentRows)
 
             If plist.Count = 0 Then

@@ -50,6 +50,7 @@ Namespace Global.DGVPrinterHelper
             End Using
         End Sub
 
+        ''' <summary>The width given for the column; its own width where none, or none above zero, is given.</summary>
         Private Function Width(ByVal column As DataGridViewColumn) As Single
             Dim w As Single
             Return If(ColumnWidths.TryGetValue(column.Name, w) AndAlso w > 0, w, column.Width)

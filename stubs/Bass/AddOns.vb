@@ -1,7 +1,8 @@
 ' Stand-in for the BASS.NET add-ons (Fx, Mix, Aac, Enc, Tags, Sfx) and Misc.Visuals, which no
-' registry here serves. Tempo and split streams follow their source file stream; the encoder runs
-' the given command line and feeds it the recorded samples; Sfx plugins and Visuals are renderer
-' stand-ins that give handles and blank images.
+' registry here serves. Tempo and split streams follow their source file stream; BPM detection
+' decodes the file with lame and reads the beat from its energy; the encoder runs the given
+' command line and feeds it the recorded samples; Sfx plugins and Visuals are renderer stand-ins
+' that give handles and blank images.
 
 Namespace Global.Un4seen.Bass.AddOn.Fx
     <Flags()> Public Enum BASSFXBpm
