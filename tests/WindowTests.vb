@@ -119,6 +119,10 @@ Public Class WindowTests
     Public Sub WindowBoundsComeBackAtTheNextStart()
         Ui.Run(Sub()
                    Try
+                       ' My.Application is one per thread, and the settings register their save on
+                       ' the one of the thread that reads them first: as in the program, let that be
+                       ' the window's thread.
+                       GetType(Global.mp3player.My.MySettings).GetField("addedHandler", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, False)
                        Dim main As Form1 = Program.StartWithTracks("a.mp3")
                        main.Bounds = New Rectangle(20, 10, 600, 440)
                        main.Close()
