@@ -70,6 +70,7 @@ Public Class Options
         Catch ex As Exception
             MsgBox(settingsmessage, MsgBoxStyle.Critical, "Error updating user settings...")
         End Try
+        If Form1.watchfolder IsNot Nothing Then Form1.watchfolder.EnableRaisingEvents = False
         Form1.fred()
         DialogResult = DialogResult.OK
     End Sub

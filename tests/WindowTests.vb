@@ -23,7 +23,15 @@ Public Class WindowTests
                    Global.mp3player.My.Settings.watchfolders = True
                    Try
                        Dim main As Form1 = Program.StartWithTracks("a.mp3")
+                       Ui.Answers.Enqueue("OK")
+                       Ui.CallPrivate(main, "ToolStripButton12_Click", Nothing, EventArgs.Empty)
                        Library.CopyTrack(Global.mp3player.My.Settings.mp3path, "b.mp3")
+                       Ui.Wait(2000)
+                       Assert.Equal(2, main.DataGridView1.RowCount)
+                       Ui.Inspect = Sub(f) DirectCast(f, Options).chkWatch.Checked = False
+                       Ui.Answers.Enqueue("OK")
+                       Ui.CallPrivate(main, "ToolStripButton12_Click", Nothing, EventArgs.Empty)
+                       Library.CopyTrack(Global.mp3player.My.Settings.mp3path, "c.mp3")
                        Ui.Wait(2000)
                        Assert.Equal(2, main.DataGridView1.RowCount)
                    Finally
