@@ -187,6 +187,12 @@ Public Module Program
         Return main
     End Function
 
+    ''' <summary>Opens Options from the toolbar and presses one of its buttons.</summary>
+    Public Sub FromOptions(ByVal main As Form1, ByVal button As String)
+        Ui.Answers.Enqueue(button)
+        Ui.CallPrivate(main, "ToolStripButton12_Click", Nothing, EventArgs.Empty)
+    End Sub
+
     ''' <summary>Scans the music folder with the toolbar's Scan button.</summary>
     Public Sub Scan(ByVal main As Form1)
         main.ToolStripButton1_Click(main.ToolStripButton1, EventArgs.Empty)

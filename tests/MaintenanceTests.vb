@@ -12,12 +12,6 @@ Public Class MaintenanceTests
         Return main
     End Function
 
-    ''' <summary>Opens Options from the toolbar and presses one of its buttons.</summary>
-    Private Shared Sub FromOptions(ByVal main As Form1, ByVal button As String)
-        Ui.Answers.Enqueue(button)
-        Ui.CallPrivate(main, "ToolStripButton12_Click", Nothing, EventArgs.Empty)
-    End Sub
-
     <Fact>
     Public Sub BackupRestoreAndDeleteABackup()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "mp3player-backup-" & Guid.NewGuid().ToString("N"))
@@ -31,7 +25,7 @@ Public Class MaintenanceTests
                        Ui.CallPrivate(main, "Button1_Click", Nothing, EventArgs.Empty)
                        main.DataGridView1.Item("playlist", 0).Value = True
                        Ui.CallPrivate(main, "ToolStripButton17_Click", Nothing, EventArgs.Empty)
-                       FromOptions(main, "Backup...")
+                       Program.FromOptions(main, "Backup...")
                        Ui.Answers.Enqueue("OK")
                        Ui.Answers.Enqueue("OK")
                        Global.mp3player.My.Forms.backup.Button1.PerformClick()
@@ -44,7 +38,7 @@ Public Class MaintenanceTests
                        Assert.Equal(1, main.DataGridView1.RowCount)
 
                        Global.mp3player.My.Settings.mygenres = New Specialized.StringCollection
-                       FromOptions(main, "Backup...")
+                       Program.FromOptions(main, "Backup...")
                        For Each answer As String In {"OK", saved & "|Open", "No"}
                            Ui.Answers.Enqueue(answer)
                        Next
@@ -53,7 +47,7 @@ Public Class MaintenanceTests
                        Assert.Equal({"Party"}, main.ListBox1.Items.Cast(Of String)())
                        Assert.Equal({"Jazz", "Rock"}, Global.mp3player.My.Settings.mygenres.Cast(Of String)())
 
-                       FromOptions(main, "Backup...")
+                       Program.FromOptions(main, "Backup...")
                        Ui.Answers.Enqueue(saved & "|Open")
                        Ui.Answers.Enqueue("OK")
                        Global.mp3player.My.Forms.backup.Button3.PerformClick()
@@ -72,7 +66,7 @@ Public Class MaintenanceTests
                    IO.Directory.CreateDirectory(moved)
                    Dim old As String = main.DataGridView1.Item("filepath", 0).Value & "a.mp3"
                    IO.File.Move(old, IO.Path.Combine(moved, "a.mp3"))
-                   FromOptions(main, "Check library...")
+                   Program.FromOptions(main, "Check library...")
                    Dim checker As check = Global.mp3player.My.Forms.check
                    Dim pressFind As New Timer With {.Interval = 200}
                    AddHandler pressFind.Tick, Sub()

@@ -23,14 +23,12 @@ Public Class WindowTests
                    Global.mp3player.My.Settings.watchfolders = True
                    Try
                        Dim main As Form1 = Program.StartWithTracks("a.mp3")
-                       Ui.Answers.Enqueue("OK")
-                       Ui.CallPrivate(main, "ToolStripButton12_Click", Nothing, EventArgs.Empty)
+                       Program.FromOptions(main, "OK")
                        Library.CopyTrack(Global.mp3player.My.Settings.mp3path, "b.mp3")
                        Ui.Wait(2000)
                        Assert.Equal(2, main.DataGridView1.RowCount)
                        Ui.Inspect = Sub(f) DirectCast(f, Options).chkWatch.Checked = False
-                       Ui.Answers.Enqueue("OK")
-                       Ui.CallPrivate(main, "ToolStripButton12_Click", Nothing, EventArgs.Empty)
+                       Program.FromOptions(main, "OK")
                        Library.CopyTrack(Global.mp3player.My.Settings.mp3path, "c.mp3")
                        Ui.Wait(2000)
                        Assert.Equal(2, main.DataGridView1.RowCount)
