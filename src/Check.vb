@@ -5,7 +5,8 @@ Public Class check
     Public buttonclicked As String
     ''' <summary>
     ''' Starts a check and also stops one. A Stop click arrives here as a nested call from a
-    ''' DoEvents inside the running loop, and the "cancel" it sets ends that loop at its next check.
+    ''' DoEvents inside the running loop; it only sets "cancel", which ends that loop at its next
+    ''' check or wait.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If Button1.Text = "Start Checking" Then
@@ -15,6 +16,7 @@ Public Class check
             stopwaiting = True
             buttonclicked = "cancel"
             Button1.Enabled = False
+            Exit Sub
         End If
         ' Holds the seq of each track marked for removal. Rows are deleted only after the loop,
         ' because a removed track is still looked up by seq at NextTrack in the same pass.
@@ -78,8 +80,12 @@ Public Class check
                 End If
 ' Reached again after a cancelled browse or a file not found in the same folder.
 WAITFORBUTTON:
-                stopwaiting = False
-                buttonclicked = ""
+                ' A Stop or close that came while the track was checked keeps its cancel and ends
+                ' the wait at once.
+                If buttonclicked <> "cancel" Then
+                    stopwaiting = False
+                    buttonclicked = ""
+                End If
                 Button3.Visible = True
                 Button4.Visible = True
                 Button5.Visible = True
@@ -255,6 +261,7 @@ SHOWCOUNTS:
 
     Private Sub check_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         stopwaiting = True
+        buttonclicked = "cancel"
     End Sub
 
     Private Sub check_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -37,8 +37,8 @@ Partial Public Class Form1
 
         Next
 
-        ' The send button is looked up by id below. If the page has no element with that id,
-        ' GetElementById returns Nothing and the click call throws.
+        ' The send button is looked up by id below. A page without it, such as the result page
+        ' after sending, is left alone.
         Dim divs2 As HtmlElementCollection = WebBrowser1.Document.GetElementsByTagName("input")
 
         For Each div2 As HtmlElement In divs2
@@ -51,7 +51,8 @@ Partial Public Class Form1
         Next
 
         'click send button
-        WebBrowser1.Document.GetElementById("sendbutton").InvokeMember("click")
+        Dim sendbutton As HtmlElement = WebBrowser1.Document.GetElementById("sendbutton")
+        If sendbutton IsNot Nothing Then sendbutton.InvokeMember("click")
 
     End Sub
 
@@ -89,11 +90,11 @@ Partial Public Class Form1
                 Dim mo As ManagementObject
 
                 'Date
-                Dim tday As DateTime
+                Dim tday As String
                 Try
-                    ' If the formatted text cannot be turned back into a DateTime, the catch
-                    ' writes Now in its default form instead.
-                    tday = Format(DateTime.Parse(Now), "dd/MM/yyyy hh:mm:ss")
+                    ' The date is written as day/month/year with a 24-hour time. If Now cannot be
+                    ' read back as a date, the catch writes it in its default form instead.
+                    tday = Format(DateTime.Parse(Now), "dd/MM/yyyy HH:mm:ss")
                     statstext = statstext & "Date: " & tday & vbCrLf
                 Catch
                     statstext = statstext & "Date: " & Now & vbCrLf
@@ -182,8 +183,8 @@ Partial Public Class Form1
                     ' install date.
                     fizinfo = New System.IO.FileInfo(System.AppDomain.CurrentDomain.BaseDirectory)
 
-                    Dim finstalled As DateTime
-                    finstalled = Format(DateTime.Parse(fizinfo.CreationTime), "dd/MM/yyyy hh:mm:ss")
+                    Dim finstalled As String
+                    finstalled = Format(DateTime.Parse(fizinfo.CreationTime), "dd/MM/yyyy HH:mm:ss")
                     statstext = statstext & "Installed: " & finstalled & vbCrLf
                 Catch
 
@@ -257,8 +258,8 @@ Partial Public Class Form1
                     statstext = statstext + "iTune: " & mp4total & ")" + vbCrLf
                     'ust last played
                     Try
-                        Dim dtday As DateTime
-                        dtday = Format(DateTime.Parse(musdate), "dd/MM/yyyy hh:mm:ss")
+                        Dim dtday As String
+                        dtday = Format(DateTime.Parse(musdate), "dd/MM/yyyy HH:mm:ss")
                         statstext = statstext & "Last played: " & dtday & " (" + lastplayed + ")" + vbCrLf
                     Catch
                         statstext = statstext & "Last played: " & musdate & " (" + lastplayed + ")" + vbCrLf

@@ -88,6 +88,7 @@ Partial Public Class Form1
                 printer.ColumnStyles(skillgrid.Columns.Item(i).Name).forecolor = Color.Black
             Next
         End If
+        If Not printer.ColumnStyles.ContainsKey("BPM") Then printer.ColumnStyles("BPM") = skillgrid.DefaultCellStyle.Clone
         printer.ColumnStyles(skillgrid.Columns("BPM").Name).Alignment = DataGridViewContentAlignment.MiddleRight
         printer.Footer = "MP3 Library Player - Version " & My.Application.Info.Version.ToString
         printer.FooterSpacing = 50

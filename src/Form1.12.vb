@@ -115,7 +115,7 @@ Partial Public Class Form1
         playcnt = 0
 
         If playname = ".xml" Then
-            Dim myReader As New StreamReader(loadfile.FileName)
+            Using myReader As New StreamReader(loadfile.FileName)
             Dim line As String
 
             Do While myReader.EndOfStream = False
@@ -199,7 +199,7 @@ Partial Public Class Form1
                 End If
 
             Loop
-            myReader.Close()
+            End Using
             ' Validate and EndEdit commit pending edits before Update writes the new table2
             ' rows to the database.
             Me.Validate()
@@ -208,7 +208,7 @@ Partial Public Class Form1
         Else
             Dim exflag As Boolean = False
             If playname = ".m3u" Then
-                Dim myReader As New StreamReader(loadfile.FileName)
+                Using myReader As New StreamReader(loadfile.FileName)
                 Dim line As String
 
                 Do While myReader.EndOfStream = False
@@ -278,6 +278,7 @@ Partial Public Class Form1
                                     If LCase(loadrow.Cells("filename").Value) = LCase(filename) Then
                                         If LCase(loadrow.Cells("path").Value) = LCase(filepath) Then
                                             If loadrow.Cells("ID").Value = ToolStripLabel2.Text Then
+                                                skipcheck = False
                                                 Continue Do
                                             End If
                                         End If
@@ -310,7 +311,7 @@ Partial Public Class Form1
                         End If
                     End If
                 Loop
-                myReader.Close()
+                End Using
                 Me.Validate()
                 Me.Table2BindingSource.EndEdit()
                 Table2TableAdapter.Update(Me.MusicDataSet.Tables("table2"))

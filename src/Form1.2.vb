@@ -30,6 +30,7 @@ Partial Public Class Form1
             MsgBox(settingsmessage, MsgBoxStyle.Critical, "Error updating user settings...")
             userconfigerror = True
             Application.Exit()
+            Exit Sub
         End Try
 
         Me.KeyPreview = True ' gives main form first shot at key press

@@ -50,9 +50,9 @@ Partial Public Class Form1
             Dim moReturn As ManagementObjectCollection
             Dim moSearch As ManagementObjectSearcher
             errortext = "MP3 Library Error Report" & vbNewLine & vbNewLine
-            Dim mydate As Date
+            Dim mydate As String
             Try
-                mydate = CType(Format(DateTime.Parse(Now), "dd/MM/yyyy hh:mm:ss"), Date)
+                mydate = Format(DateTime.Parse(Now), "dd/MM/yyyy HH:mm:ss")
                 errortext = errortext & "Date: " & mydate & vbNewLine
 
             Catch
@@ -62,7 +62,7 @@ Partial Public Class Form1
             Dim TotalMemory As Integer
             Dim AvailableMemory As Integer
             Dim myini As FileInfo
-            Dim MyInstallDate As Date
+            Dim MyInstallDate As String
 
             Try
                 errortext = errortext & "Operating system: " & My.Computer.Info.OSFullName & " (" & My.Computer.Info.OSVersion.ToString & ")" & vbNewLine
@@ -128,7 +128,7 @@ Partial Public Class Form1
                 ' The install date is taken from the creation time of the application folder. If
                 ' formatting fails, the Catch writes the raw value instead.
                 myini = CType(New FileInfo(System.AppDomain.CurrentDomain.BaseDirectory), FileInfo)
-                MyInstallDate = CType(Format(DateTime.Parse(myini.CreationTime), "dd/MM/yyyy hh:mm:ss"), Date)
+                MyInstallDate = Format(DateTime.Parse(myini.CreationTime), "dd/MM/yyyy HH:mm:ss")
                 errortext = errortext & "Installed: " & MyInstallDate & vbNewLine
             Catch
                 myini = CType(New FileInfo(System.AppDomain.CurrentDomain.BaseDirectory), FileInfo)

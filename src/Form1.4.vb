@@ -265,7 +265,7 @@ Partial Public Class Form1
         End If
 
         If ToolStripButton3.Text = "Stop" Then
-            If Form2.KaraokeToolStripMenuItem.Checked Then
+            If Form2.KaraokeToolStripMenuItem.Checked AndAlso RecordingStatus <> "RECORDING" Then
                 Form2.RichTextBox1.ReadOnly = False
                 Form2.LyricsSelectTimer.Enabled = False
             End If
@@ -443,7 +443,7 @@ Partial Public Class Form1
         ' then reads "Play", Next only selects the following track without starting it.
         If Bass.BASS_ChannelIsActive(Stream) = BASSActive.BASS_ACTIVE_PAUSED Then
 
-            If Form2.KaraokeToolStripMenuItem.Checked Then
+            If Form2.KaraokeToolStripMenuItem.Checked AndAlso RecordingStatus <> "RECORDING" Then
                 Form2.RichTextBox1.ReadOnly = False
                 Form2.LyricsSelectTimer.Enabled = False
             End If
@@ -456,6 +456,7 @@ Partial Public Class Form1
                 Sleep(My.Settings.fadetime * 1000)
             End If
             Bass.BASS_ChannelStop(samplechannel)
+            Bass.BASS_StreamFree(samplechannel)
             sample_loop.Button3.BackColor = Color.White
             loopOn = False
             ToolStripButton3.Image = My.Resources.mp_play

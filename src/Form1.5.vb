@@ -192,7 +192,7 @@ Partial Public Class Form1
 						Form2.LyricsSelectTimer.Enabled = True
 						Form2.resynclyrics()
 						Form2.calcscrollposition()
-						Form2.RichTextBox1.Select(Form2.RichTextBox1.Text.Length - 1, 0)
+						Form2.RichTextBox1.Select(0, 0)
 						Form2.RichTextBox1.Focus()
 					End If
 					Exit Sub

@@ -183,7 +183,7 @@ Partial Public Class Form1
             Dim file_dir As Object
 
             ' The progress maximum is set from the first dropped item. Each folder later resets it
-            ' to its own file count.
+            ' to its own file count, and each loose file sets it back to the number dropped.
             If File.Exists(dArray(0)) Then
                 folderprogress.ProgressBar1.Maximum = dArray.Length
             ElseIf Directory.Exists(dArray(0)) Then
@@ -196,6 +196,7 @@ Partial Public Class Form1
 
                 If File.Exists(dArray(n)) Then
 
+                    folderprogress.ProgressBar1.Maximum = dArray.Length
                     folderprogress.ProgressBar1.Value = n + 1
 
                     adddropped(dArray(n))
@@ -239,7 +240,7 @@ Partial Public Class Form1
             Table1TableAdapter.Update(CType(MusicDataSet.Tables("table1"), musicDataSet.Table1DataTable))
 
             Table1BindingSource.ResetBindings(True)
-            ToolStripLabel1.Text = DataGridView1.CurrentCell.RowIndex + 1 & " of " & Table1BindingSource.Count
+            ToolStripLabel1.Text = If(DataGridView1.CurrentCell Is Nothing, 0, DataGridView1.CurrentCell.RowIndex + 1) & " of " & Table1BindingSource.Count
 
             Activate()
 
@@ -321,6 +322,8 @@ Partial Public Class Form1
                 drnew.Item("comment") = Strings.Left(Trim(InTag.comment), 255)
                 drnew.Item("protection") = Strings.Left(Un4seen.Bass.Utils.BASSTagTypeToString(InTag.tagType), 20)
 
+                Bass.BASS_StreamFree(Stream)
+            Else
                 Bass.BASS_StreamFree(Stream)
             End If
 

@@ -249,8 +249,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Validate and EndEdit commit any pending grid edit before Update writes the table. Any
-    ''' exception is caught here without a message, and the cursor is restored either way.
+    ''' Validate and EndEdit commit any pending grid edit before Update writes the table. A
+    ''' failure is reported, and the cursor is restored either way.
     ''' </summary>
     Public Sub SaveLibrary()
 
@@ -263,7 +263,8 @@ Partial Public Class Form1
             DataGridView1.EndEdit()
             Me.Table1BindingSource.EndEdit()
             Me.Table1TableAdapter.Update(Me.MusicDataSet.Tables("table1"))
-        Catch
+        Catch ex As Exception
+            MsgBox("A problem has occured saving the library!" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Save error...")
         End Try
 
         Me.Cursor = Cursors.Default
@@ -419,7 +420,7 @@ Partial Public Class Form1
 
             If DataGridView1.RowCount <> 0 Then
                 ' The title is "artist - title" when both are non-empty, otherwise the filename.
-                If DataGridView1("ArtistDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value > "" And DataGridView1("TitleDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value > "" Then
+                If DataGridView1("ArtistDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value & "" > "" And DataGridView1("TitleDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value & "" > "" Then
                     Me.Text = DataGridView1("ArtistDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value & " - " & DataGridView1("TitleDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value
                 Else
                     Me.Text = DataGridView1("FilenameDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value

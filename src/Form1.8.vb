@@ -72,9 +72,9 @@ Partial Public Class Form1
 
         For i = skillgrid.SelectedRows.Count - 1 To 0 Step -1   ' update the data sourc e before you delete the rows
             For Each q In MusicDataSet.Table2.Rows
-                ' Only records under the playlist name shown in ToolStripLabel2 are matched. The
-                ' first full match ends the scan, so each selected row removes one record.
-                If q.Item("ID") = ToolStripLabel2.Text Then
+                ' Only records under the playlist name shown in ToolStripLabel2 and not yet taken are
+                ' matched. The first full match ends the scan, so each selected row removes one record.
+                If q.Item("ID") = ToolStripLabel2.Text AndAlso Array.IndexOf(seqrem, CInt(q.Item("seq"))) < 0 Then
                     If q.Item("artist") = skillgrid.SelectedRows(i).Cells.Item("artist").Value Then
                         If q.Item("title") = skillgrid.SelectedRows(i).Cells.Item("title").Value Then
                             If q.Item("path") = skillgrid.SelectedRows(i).Cells.Item("path").Value Then
@@ -160,14 +160,15 @@ Partial Public Class Form1
 
 jump:
 
-        ' Any save error is swallowed with no message to the user.
+        ' A save error is reported to the user.
         Try
             ' Validate commits a pending cell edit before EndEdit and Update.
             Me.Validate() '  update the dataset with the chnages to the grid.
             Table2BindingSource.EndEdit()
             Table2TableAdapter.Update(MusicDataSet.Tables("table2"))
             view.Dispose()
-        Catch
+        Catch ex As Exception
+            MsgBox("A problem has occured saving the playlist!" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Save error...")
         End Try
 
         Call DoPlayTime()
@@ -414,8 +415,9 @@ skiptrack:
 
 
     Private Sub skillgrid_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
-        ' Copy must match the effect allowed by DoDragDrop, or DragDrop is not raised.
-        e.Effect = DragDropEffects.Copy
+        ' Only a dragged playlist row is taken. Copy must match the effect allowed by DoDragDrop,
+        ' or DragDrop is not raised.
+        If e.Data.GetDataPresent(GetType(DataGridViewRow)) Then e.Effect = DragDropEffects.Copy
     End Sub
 
     Private Sub skillgrid_DragOver(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)

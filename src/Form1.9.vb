@@ -43,10 +43,10 @@ Partial Public Class Form1
         ' Rows are walked from the end because each one is removed by index inside the loop.
         ' Starting at Count - 2 leaves the last grid row untouched.
         For I = skillgrid.Rows.Count - 2 To 0 Step -1
-            ' Only the first Table2 row of this playlist that matches artist, title, path and
-            ' filename is taken, and playcnt drops by one per match.
+            ' Only the first Table2 row of this playlist not yet taken that matches artist, title,
+            ' path and filename is taken, and playcnt drops by one per match.
             For Each pd In MusicDataSet.Table2.Rows
-                If pd("ID") = ToolStripLabel2.Text Then
+                If pd("ID") = ToolStripLabel2.Text AndAlso Array.IndexOf(skiparray, CInt(pd("seq"))) < 0 Then
                     If pd("artist") = skillgrid.Rows(I).Cells("artist").Value Then
                         If pd("title") = skillgrid.Rows(I).Cells("title").Value Then
                             If pd("path") = skillgrid.Rows(I).Cells("path").Value Then
@@ -121,7 +121,7 @@ Partial Public Class Form1
 
         ' The library is saved before Table1 is reloaded from the database.
         SaveLibrary()
-        If DataGridView1.Rows.Count > 0 Then
+        If DataGridView1.SelectedRows.Count > 0 Then
             ' Remembers the selected track's seq before Fill rebuilds the rows, so ReSelectRow can
             ' select it again.
             SelectedRowID = DataGridView1.SelectedRows(0).Cells("SeqDataGridViewTextBoxColumn").Value
@@ -321,6 +321,8 @@ Partial Public Class Form1
         Dim PrintColumns As Integer
 
         Dim setlyrics As Boolean = False
+        Dim lyricsvisible As Boolean = DataGridView1.Columns("lyrics").Visible
+        Dim biovisible As Boolean = DataGridView1.Columns("bio").Visible
         ' Lyrics and biography can make rows very tall. If they are hidden here, setlyrics records
         ' it so they are shown again after the preview, and columns the user had hidden stay
         ' hidden.
@@ -364,8 +366,8 @@ Partial Public Class Form1
         printer.PrintSettings.DefaultPageSettings.Landscape = True
         printer.PrintPreviewDataGridView(DataGridView1)
         If setlyrics = True Then
-            DataGridView1.Columns("lyrics").Visible = True
-            DataGridView1.Columns("bio").Visible = True
+            DataGridView1.Columns("lyrics").Visible = lyricsvisible
+            DataGridView1.Columns("bio").Visible = biovisible
         End If
     End Sub
 
@@ -433,7 +435,7 @@ Partial Public Class Form1
 
                     For Each c In r.Cells
                         If c.Visible = True Then
-                            If c.ColumnIndex <> 3 Then 'duration
+                            If c.ColumnIndex <> 3 Then 'checked (playlist), as in the header row
                                 If c.ColumnIndex = 22 Or c.ColumnIndex = 23 Then ' lyrics or biography
                                     ' Double quotes become apostrophes and line breaks and tabs
                                     ' become spaces, so the value stays one quoted field on one
@@ -465,7 +467,7 @@ Partial Public Class Form1
 
                                         Dim strResult As Integer = InStr(part2, ". ", CompareMethod.Text)
                                         part1 = Mid(Lyric, 1, 30000 + strResult)
-                                        part2 = Mid(Lyric, 30000 + strResult + 2)
+                                        part2 = Mid(Lyric, 30000 + strResult + If(strResult > 0, 2, 1))
 
 
                                         line$ = line$ & "," & ControlChars.Quote & part1 & ControlChars.Quote

@@ -20,7 +20,7 @@ Partial Public Class Form1
         If m.Msg = 793 Then
             ' The command code is the high 16 bits of LParam with the top four bits cleared. For
             ' example, a high word of &H800E gives &H800E And Not &HF000 = 14.
-            Select Case CInt((CUInt(CType(m.LParam, Integer)) >> 16) And Not &HF000UL)
+            Select Case CInt((m.LParam.ToInt64() >> 16) And &HFFF)
                 Case 13
                     ToolStripButton3_Click(Nothing, Nothing)
                 Case 14
@@ -254,18 +254,18 @@ Partial Public Class Form1
             Try
                 Me.Validate()
                 Me.Table1BindingSource.EndEdit()
-                ' Save failures are ignored, and the new row stays only in the dataset.
                 Me.Table1TableAdapter.Update(Me.MusicDataSet.Tables("table1"))
             Catch ex As Exception
+                MsgBox("A problem has occured saving the library!" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Save error...")
             End Try
             If Me.DataGridView1.InvokeRequired = True Then
                 Me.DataGridView1.Invoke(New MethodInvoker(AddressOf AssignData2))
             Else
                 Table1BindingSource.ResetBindings(True)
             End If
-            ' The label shows the current row as 1-based. For example, row index 0 of 12 rows
-            ' gives "1 of 12".
-            ToolStripLabel1.Text = CStr(DataGridView1.CurrentCell.RowIndex + 1) & " of " & CStr(Table1BindingSource.Count)
+            ' The label is set on the window's thread and shows the current row as 1-based. For
+            ' example, row index 0 of 12 rows gives "1 of 12"; with no current row it reads "0 of 0".
+            Me.Invoke(New MethodInvoker(Sub() ToolStripLabel1.Text = CStr(If(DataGridView1.CurrentCell Is Nothing, 0, DataGridView1.CurrentCell.RowIndex + 1)) & " of " & CStr(Table1BindingSource.Count)))
         End If
 
     End Sub
@@ -277,6 +277,7 @@ Partial Public Class Form1
         End If
         If Not My.Settings.mp3path = "" Or Not My.Settings.mp3path = Nothing Then
             If My.Settings.watchfolders Then
+                If watchfolder IsNot Nothing Then watchfolder.Dispose()
                 watchfolder = New System.IO.FileSystemWatcher()
                 Me.watchfolder.Path = My.Settings.mp3path
                 Me.watchfolder.IncludeSubdirectories = My.Settings.subfolder

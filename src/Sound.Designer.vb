@@ -518,7 +518,7 @@ Partial Class Sound
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(73, 12)
         Me.Label4.TabIndex = 18
-        Me.Label4.Text = "Mix 0db"
+        Me.Label4.Text = "Mix -10db"
         Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Label3

@@ -225,6 +225,8 @@ Public Class backup
                 Dim currentRow As String()
                 Dim currentField As String
 
+                ' The parser skips blank lines, so an empty genre line is counted here.
+                If My.Computer.FileSystem.ReadAllText(backupgenresname).StartsWith(vbCrLf) Then counter = 1
                 Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(backupgenresname)
 
                     MyReader.TextFieldType = FieldType.Delimited
@@ -326,10 +328,9 @@ Public Class backup
             Dim strbackup As String = backupgenresname & "mlp"
             Dim strbackupmlg As String = backupgenresname & "mlg"
 
-            ' The .mlp goes first. If its .mlg is missing, that delete throws and the error is
-            ' shown after the .mlp is already gone.
-            My.Computer.FileSystem.DeleteFile(strbackup)
-            My.Computer.FileSystem.DeleteFile(strbackupmlg)
+            ' Each file of the pair that exists is deleted, so a missing partner stops neither.
+            If IO.File.Exists(strbackup) Then My.Computer.FileSystem.DeleteFile(strbackup)
+            If IO.File.Exists(strbackupmlg) Then My.Computer.FileSystem.DeleteFile(strbackupmlg)
 
             MessageBox.Show("Library backup delete successful.", "Delete successful", MessageBoxButtons.OK)
 

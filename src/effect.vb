@@ -14,6 +14,7 @@ Public Class Effect
         SpectrumTimer.Enabled = False
         Un4seen.Bass.AddOn.Sfx.BassSfx.BASS_SFX_PluginStop(hSFX)
         Un4seen.Bass.AddOn.Sfx.BassSfx.BASS_SFX_PluginFree(hSFX)
+        ReleaseDC(PictureBox1.Handle, hVisDC)
     End Sub
     Private Sub Effect_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
@@ -83,7 +84,7 @@ Public Class Effect
         Label1.Visible = False
         PictureBox1.Visible = True
 
-        hSFX = Un4seen.Bass.AddOn.Sfx.BassSfx.BASS_SFX_PluginCreate(AppDomain.CurrentDomain.BaseDirectory & "plugins\" & e.ClickedItem.Text & ".svp", PictureBox1.Handle, PictureBox1.Width, PictureBox1.Height, 0)
+        hSFX = Un4seen.Bass.AddOn.Sfx.BassSfx.BASS_SFX_PluginCreate(e.ClickedItem.Tag, PictureBox1.Handle, PictureBox1.Width, PictureBox1.Height, 0)
         Un4seen.Bass.AddOn.Sfx.BassSfx.BASS_SFX_PluginSetStream(hSFX, Stream)
         Un4seen.Bass.AddOn.Sfx.BassSfx.BASS_SFX_PluginStart(hSFX)
         VisualTimer.Enabled = True
@@ -234,10 +235,10 @@ Public Class Effect
             ' GetFiles throws when the plugins folder is missing. The Catch reports it and closes
             ' the form before any plugin is created.
             For Each filename In My.Computer.FileSystem.GetFiles(AppDomain.CurrentDomain.BaseDirectory & "plugins\", FileIO.SearchOption.SearchAllSubDirectories, "*.svp")
-                ' Files are found in every subfolder of plugins, but each is listed only by its
-                ' ProperCase file name without extension. The Sonique click handler rebuilds the
-                ' path from this text.
-                SoniqueToolStripMenuItem.DropDownItems.Add(StrConv(Trim(System.IO.Path.GetFileNameWithoutExtension(filename)), VbStrConv.ProperCase), Nothing)
+                ' Files are found in every subfolder of plugins, and each is listed by its
+                ' ProperCase file name without extension. The item keeps the file's full path for
+                ' the Sonique click handler.
+                SoniqueToolStripMenuItem.DropDownItems.Add(StrConv(Trim(System.IO.Path.GetFileNameWithoutExtension(filename)), VbStrConv.ProperCase), Nothing).Tag = filename
             Next
             For Each i As System.Windows.Forms.ToolStripItem In SoniqueToolStripMenuItem.DropDownItems
                 If TypeOf i Is System.Windows.Forms.ToolStripMenuItem Then
@@ -292,7 +293,7 @@ Public Class Effect
             vuleft.Height = Me.Height / 5
             vuright.Height = Me.Height / 5
             vuright.Left = Me.Width - vuright.Width - 10
-            vuleft.Left = Me.Width - vuright.Width - vuleft.Width - 15
+            vuleft.Left = Me.Width - vuright.Width - vuleft.Width - 13
         End If
     End Sub
     ''' <summary>
@@ -336,14 +337,16 @@ Public Class Effect
         Call Help.ShowHelp(Me, My.Application.Info.DirectoryPath & "\mp3player.chm", HelpNavigator.Topic, "effects.htm")
     End Sub
     Private Sub VisualTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VisualTimer.Tick
-        ' A handle of -1 is skipped so no render is attempted without a created plugin.
-        If hSFX <> -1 Then Un4seen.Bass.AddOn.Sfx.BassSfx.BASS_SFX_PluginRender(hSFX, Stream, hVisDC)
+        ' A handle of 0 is skipped so no render is attempted without a created plugin.
+        If hSFX <> 0 Then Un4seen.Bass.AddOn.Sfx.BassSfx.BASS_SFX_PluginRender(hSFX, Stream, hVisDC)
     End Sub
     ''' <summary>
     ''' One frame is drawn every 50 ms (about 20 per second), using the current specindex, followed
     ''' by the level meters.
     ''' </summary>
     Private Sub SpectrumTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpectrumTimer.Tick
+        ' The frame shown until now is released once the new one replaces it.
+        Dim shown As Image = PictureBox1.Image
         If specindex = 1 Then
             PictureBox1.Image = _vis.CreateSpectrum(Stream, PictureBox1.Width, PictureBox1.Height, Color.Lime, Color.Red, Color.Black, False, False, False)
         End If
@@ -406,6 +409,7 @@ Public Class Effect
         If specindex = 14 Then
             PictureBox1.Image = _vis.CreateWaveForm(Stream, PictureBox1.Width, PictureBox1.Height, Color.Green, Color.Red, Color.Gray, Color.Black, 1, True, False, True)
         End If
+        If shown IsNot Nothing AndAlso shown IsNot PictureBox1.Image Then shown.Dispose()
 
         ' BASS packs both channel levels into one integer: the low word is left and the high word
         ' is right, each 0 to 32768, which is why the meter scales run to 32768. For example,

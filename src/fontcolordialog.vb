@@ -51,16 +51,18 @@ Public Class fontcolordialog
             e.DrawBackground()
             e.DrawFocusRectangle()
 
-            ' State is a set of flags, so these equality tests hold only when that flag appears
-            ' alone. Combined states get black text.
-            If e.State = DrawItemState.Selected OrElse e.State = DrawItemState.ComboBoxEdit Then
+            ' State is a set of flags: a selected item gets white text whatever flags come with it,
+            ' and so does the edit box drawn alone.
+            If (e.State And DrawItemState.Selected) = DrawItemState.Selected OrElse e.State = DrawItemState.ComboBoxEdit Then
                 br = Brushes.White
             Else
                 br = Brushes.Black
             End If
 
-            e.Graphics.DrawRectangle(New Pen(c), rc)
-            e.Graphics.FillRectangle(New SolidBrush(c), rc)
+            Using swatchpen As New Pen(c), swatchbrush As New SolidBrush(c)
+                e.Graphics.DrawRectangle(swatchpen, rc)
+                e.Graphics.FillRectangle(swatchbrush, rc)
+            End Using
             rc.Inflate(1, 1)
             e.Graphics.DrawRectangle(Pens.Black, rc)
             ' Centres the text vertically with integer division. A 15-pixel item and a 13-pixel
@@ -160,11 +162,11 @@ Public Class fontcolordialog
             If ListBox2.Items.Item(i) = Math.Round(CInt(Label7.Text), 0) Then ListBox2.SelectedIndex = i : Exit For
         Next
         If Text = "Lyrics font" Then
-            ' Each later test overwrites Label8, so the last true condition wins. ShowSample may
+            ' At most one of the style tests holds, so Label8 names the saved style. ShowSample may
             ' replace this text again.
             If My.Settings.lyricsfont.Bold = True AndAlso My.Settings.lyricsfont.Italic = True Then Label8.Text = "Bold Italic"
-            If My.Settings.lyricsfont.Bold = True Then Label8.Text = "Bold"
-            If My.Settings.lyricsfont.Italic = True Then Label8.Text = "Italic"
+            If My.Settings.lyricsfont.Bold = True AndAlso My.Settings.lyricsfont.Italic = False Then Label8.Text = "Bold"
+            If My.Settings.lyricsfont.Italic = True AndAlso My.Settings.lyricsfont.Bold = False Then Label8.Text = "Italic"
             If My.Settings.lyricsfont.Style = FontStyle.Regular Then Label8.Text = "Regular"
             ' The checkboxes are only set here, never cleared.
             If My.Settings.lyricsfont.Underline = True Then chkUnderline.Checked = True
@@ -172,8 +174,8 @@ Public Class fontcolordialog
         End If
         If Text = "Biography font" Then
             If My.Settings.biofont.Bold = True AndAlso My.Settings.biofont.Italic = True Then Label8.Text = "Bold Italic"
-            If My.Settings.biofont.Bold = True Then Label8.Text = "Bold"
-            If My.Settings.biofont.Italic = True Then Label8.Text = "Italic"
+            If My.Settings.biofont.Bold = True AndAlso My.Settings.biofont.Italic = False Then Label8.Text = "Bold"
+            If My.Settings.biofont.Italic = True AndAlso My.Settings.biofont.Bold = False Then Label8.Text = "Italic"
             If My.Settings.biofont.Style = FontStyle.Regular Then Label8.Text = "Regular"
             If My.Settings.biofont.Underline = True Then chkUnderline.Checked = True
             If My.Settings.biofont.Strikeout = True Then chkStrikeout.Checked = True
@@ -206,9 +208,9 @@ Public Class fontcolordialog
         ListBox3.Items.Clear()
         If ffont.IsStyleAvailable(FontStyle.Bold) AndAlso ffont.IsStyleAvailable(FontStyle.Italic) Then
             ListBox3.Items.Add("Bold Italic")
-            ' A family with both Bold and Italic scores 3+1+2 = 6, which matches none of the cases
-            ' below, so the chosen style stands. A family with Regular only scores 0 and is forced
-            ' to "Regular".
+            ' A style is forced only where the family has that one style: Regular only scores 4,
+            ' Bold only 1 and Italic only 2. Any two or more styles score none of these, so the
+            ' chosen style stands.
             fontstyles += 3
         End If
 
@@ -223,9 +225,9 @@ Public Class fontcolordialog
 
         If ffont.IsStyleAvailable(FontStyle.Regular) Then
             ListBox3.Items.Add("Regular")
-            fontstyles += 0
+            fontstyles += 4
         End If
-        If fontstyles = 0 Then Label8.Text = "Regular"
+        If fontstyles = 4 Then Label8.Text = "Regular"
         If fontstyles = 1 Then Label8.Text = "Bold"
         If fontstyles = 2 Then Label8.Text = "Italic"
         If fontstyles = 3 Then Label8.Text = "Bold Italic"
@@ -309,14 +311,16 @@ Public Class fontcolordialog
             e.DrawBackground()
             e.DrawFocusRectangle()
 
-            If e.State = DrawItemState.Selected OrElse e.State = DrawItemState.ComboBoxEdit Then
+            If (e.State And DrawItemState.Selected) = DrawItemState.Selected OrElse e.State = DrawItemState.ComboBoxEdit Then
                 br = Brushes.White
             Else
                 br = Brushes.Black
             End If
 
-            e.Graphics.DrawRectangle(New Pen(c), rc)
-            e.Graphics.FillRectangle(New SolidBrush(c), rc)
+            Using swatchpen As New Pen(c), swatchbrush As New SolidBrush(c)
+                e.Graphics.DrawRectangle(swatchpen, rc)
+                e.Graphics.FillRectangle(swatchbrush, rc)
+            End Using
             rc.Inflate(1, 1)
             e.Graphics.DrawRectangle(Pens.Black, rc)
             e.Graphics.DrawString(c.Name, _

@@ -119,16 +119,20 @@ Public Module Library
     Public Function NewDatabase(Optional ByVal schema As String = Nothing) As String
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "mp3player-tests-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
-        Dim sql As String = If(schema, IO.File.ReadAllText(DataFolder & "music.sql"))
-        Using db As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & IO.Path.Combine(folder, "music.mdb") & ";Version=3")
+        AppDomain.CurrentDomain.SetData("DataDirectory", folder)
+        Execute(If(schema, IO.File.ReadAllText(DataFolder & "music.sql")))
+        Return folder
+    End Function
+
+    ''' <summary>Runs SQL on the music.mdb of the data directory, as another program would.</summary>
+    Public Sub Execute(ByVal sql As String)
+        Using db As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & IO.Path.Combine(CStr(AppDomain.CurrentDomain.GetData("DataDirectory")), "music.mdb") & ";Version=3")
             db.Open()
             Using command As New Mono.Data.Sqlite.SqliteCommand(sql, db)
                 command.ExecuteNonQuery()
             End Using
         End Using
-        AppDomain.CurrentDomain.SetData("DataDirectory", folder)
-        Return folder
-    End Function
+    End Sub
 
     ''' <summary>Puts Debian's lame beside the program as the lame.exe it looks for.</summary>
     Public Sub LinkEncoder()

@@ -106,8 +106,10 @@ Public Class LibraryJobTests
         Ui.Run(Sub()
                    Dim main As Form1 = Program.StartWithTracks("a.mp3")
                    Dim height As Integer = main.Height
+                   main.DataGridView1.Item("ArtistDataGridViewTextBoxColumn", 0).Value = DBNull.Value
                    main.ToolStripButton21_Click(Nothing, EventArgs.Empty)
                    Assert.True(Global.mp3player.Module1.minimode)
+                   Assert.Equal("a.mp3", main.Text)
                    Assert.True(main.MaximumSize.Height < height)
                    main.ToolStripButton21_Click(Nothing, EventArgs.Empty)
                    Assert.False(Global.mp3player.Module1.minimode)

@@ -63,15 +63,18 @@ Public Class LyricsTests
 
     <Fact>
     Public Sub FontDialogDefaultsAreAppliedAndKept()
-        Global.mp3player.My.Settings.lyricsfont = New Font("Microsoft Sans Serif", 20)
+        Global.mp3player.My.Settings.lyricsfont = New Font("Microsoft Sans Serif", 20, FontStyle.Bold Or FontStyle.Italic)
         Global.mp3player.My.Settings.lyricscolor = Color.Red
         Ui.Run(Sub()
                    PlayingWithLyrics()
                    Dim view As Form2 = Global.mp3player.My.Forms.Form2
                    Assert.Equal(20.0F, view.RichTextBox1.Font.Size)
+                   Dim style As String = Nothing
+                   Ui.Inspect = Sub(f) style = If(style, DirectCast(f, fontcolordialog).Label8.Text)
                    Ui.Answers.Enqueue("Defaults")
                    Ui.Answers.Enqueue("OK")
                    view.LyricsFontToolStripMenuItem.PerformClick()
+                   Assert.Equal("Bold Italic", style)
                    Assert.Equal(12.0F, view.RichTextBox1.Font.Size)
                    Assert.Equal(Color.Yellow.ToArgb(), view.RichTextBox1.ForeColor.ToArgb())
                End Sub)
@@ -94,6 +97,13 @@ Public Class LyricsTests
                    main.MyProrgressBar_mousedown(bar, New MouseEventArgs(MouseButtons.Left, 1, CInt(bar.Width * 0.8), 1, 0))
                    Assert.Equal("Napoleon did surrender", SelectedLine())
                    Assert.True(view.endreached)
+                   Global.mp3player.My.Settings.rewind = True
+                   Try
+                       main.ToolStripButton4_Click(Nothing, EventArgs.Empty)
+                   Finally
+                       Global.mp3player.My.Settings.rewind = False
+                   End Try
+                   Assert.Equal(0, view.RichTextBox1.SelectionStart)
                End Sub)
     End Sub
 

@@ -46,6 +46,15 @@ Public Class MaintenanceTests
                        Assert.Equal(2, main.DataGridView1.RowCount)
                        Assert.Equal({"Party"}, main.ListBox1.Items.Cast(Of String)())
                        Assert.Equal({"Jazz", "Rock"}, Global.mp3player.My.Settings.mygenres.Cast(Of String)())
+                       IO.File.WriteAllText(IO.Path.ChangeExtension(saved, "mlg"), vbCrLf & "Fav")
+                       Program.FromOptions(main, "Backup...")
+                       For Each answer As String In {"OK", saved & "|Open", "No"}
+                           Ui.Answers.Enqueue(answer)
+                       Next
+                       Global.mp3player.My.Forms.backup.Button2.PerformClick()
+                       Assert.Empty(Global.mp3player.My.Settings.mygenres)
+                       Assert.Equal({"Fav"}, Global.mp3player.My.Settings.favList.Cast(Of String)())
+                       Global.mp3player.My.Settings.favList = New Specialized.StringCollection
 
                        Program.FromOptions(main, "Backup...")
                        Ui.Answers.Enqueue(saved & "|Open")
@@ -83,6 +92,25 @@ Public Class MaintenanceTests
                    Dim stored As New musicDataSet
                    Call New musicDataSetTableAdapters.Table1TableAdapter().Fill(stored.Table1)
                    Assert.Contains(stored.Table1.Rows.Cast(Of DataRow)(), Function(r) CStr(r("filepath")) = moved & IO.Path.DirectorySeparatorChar)
+
+                   IO.File.Move(IO.Path.Combine(moved, "a.mp3"), IO.Path.Combine(moved, "gone.mp3"))
+                   Dim unstick As New Timer With {.Interval = 2000}
+                   AddHandler unstick.Tick, Sub() checker.stopwaiting = True
+                   unstick.Start()
+                   checker.BeginInvoke(New Action(AddressOf checker.Button1.PerformClick))
+                   checker.Button1.PerformClick()
+                   Assert.Equal("Cancelled checking file locations.", checker.Label1.Text)
+                   Dim close As New Timer With {.Interval = 200}
+                   AddHandler close.Tick, Sub()
+                                              If checker.Button4.Visible Then
+                                                  close.Stop()
+                                                  checker.Close()
+                                              End If
+                                          End Sub
+                   close.Start()
+                   checker.Button1.PerformClick()
+                   unstick.Dispose()
+                   Assert.Equal("Cancelled checking file locations.", checker.Label1.Text)
                End Sub)
     End Sub
 
@@ -134,8 +162,10 @@ Public Class MaintenanceTests
                    Dim main As Form1 = Program.StartWithTracks("a.mp3")
                    Dim due As Date = Today.AddDays(-1)
                    Global.mp3player.My.Settings.nextstatsdate = due
+                   main.MusicDataSet.Table1.Rows(0)("lastplayed") = New Date(2026, 3, 4, 15, 30, 0)
                    Ui.CallPrivate(main, "StatsTimer_Tick", Nothing, EventArgs.Empty)
                    Assert.Contains("Playlists tracks: 0", main.statstext)
+                   Assert.Contains("Last played: 04/03/2026 15:30:00", main.statstext)
                    Assert.Equal(due.AddMonths(3), Global.mp3player.My.Settings.nextstatsdate)
                End Sub)
     End Sub

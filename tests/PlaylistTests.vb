@@ -67,6 +67,9 @@ Public Class PlaylistTests
                    Dim data As New DataObject(main.skillgrid.Rows(1))
                    Ui.CallPrivate(main, "skillgrid_DragDrop", main.skillgrid, New DragEventArgs(data, 0, screen.X, screen.Y, DragDropEffects.Copy, DragDropEffects.Copy))
                    Assert.Equal({"b.mp3", "a.mp3"}, Stored().Select(Function(r) CStr(r("filename"))))
+                   Dim file As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {"x.mp3"}), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+                   Ui.CallPrivate(main, "skillgrid_DragEnter", main.skillgrid, file)
+                   Assert.Equal(DragDropEffects.None, file.Effect)
                End Sub)
     End Sub
 
@@ -93,6 +96,9 @@ Public Class PlaylistTests
                    Ui.CallPrivate(main, "RenamePlaylistToolStripMenuItem_Click", Nothing, EventArgs.Empty)
                    Assert.Equal("Road Trip", main.ToolStripLabel2.Text)
                    Assert.All(Stored(), Sub(r) Assert.Equal("Road Trip", r("ID")))
+                   Library.Execute("INSERT INTO table2 (ID, artist, title, path, filename, sortorder) SELECT ID, artist, title, path, filename, 3 FROM table2 WHERE filename = 'a.mp3'")
+                   main = Program.Reopen()
+                   main.ListBox1.SelectedIndex = 0
                    Ui.Answers.Enqueue("Yes")
                    Ui.CallPrivate(main, "Button2_Click", Nothing, EventArgs.Empty)
                    Assert.Equal(0, main.ListBox1.Items.Count)
@@ -116,7 +122,13 @@ Public Class PlaylistTests
                                     widths = DirectCast(printer, Global.DGVPrinterHelper.DGVPrinter).ColumnWidths.Keys.ToList()
                                     columns = again.skillgrid.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Name).ToList()
                                 End Sub
-                   again.PrintToolStripMenuItem1.PerformClick()
+                   Dim background As Boolean = Global.mp3player.My.Settings.printbackground
+                   Global.mp3player.My.Settings.printbackground = True
+                   Try
+                       again.PrintToolStripMenuItem1.PerformClick()
+                   Finally
+                       Global.mp3player.My.Settings.printbackground = background
+                   End Try
                    Assert.Contains(Ui.Dialogs, Function(d) d.Contains("Page") AndAlso d.Contains("Close"))
                    Assert.Subset(columns.ToHashSet(), widths.ToHashSet())
                    Assert.Contains("4 seconds", again.playtimelabel.Text)
@@ -153,7 +165,7 @@ Public Class PlaylistFileTests
         Ui.Run(Sub()
                    Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3", "c.mp3")
                    Dim folder As String = Global.mp3player.My.Settings.mp3path & IO.Path.DirectorySeparatorChar
-                   Import(main, "road mix.m3u", "#EXTM3U" & vbCrLf & "#EXTINF:-1, x - y" & vbCrLf & "/elsewhere/c.mp3" & vbCrLf & "#EXTINF:-1, x - z" & vbCrLf & "/elsewhere/a.mp3" & vbCrLf & "/elsewhere/b.mp3" & vbCrLf)
+                   Import(main, "road mix.m3u", "#EXTM3U" & vbCrLf & "#EXTINF:-1, x - y" & vbCrLf & "/elsewhere/c.mp3" & vbCrLf & "#EXTINF:-1, x - y" & vbCrLf & "/elsewhere/c.mp3" & vbCrLf & "#EXTINF:-1, x - z" & vbCrLf & "/elsewhere/a.mp3" & vbCrLf & "/elsewhere/b.mp3" & vbCrLf)
                    Assert.Equal("Road Mix", main.ToolStripLabel2.Text)
                    Assert.Equal({"c.mp3", "a.mp3"}, main.skillgrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("filename").Value)))
                    Assert.Equal(folder, main.skillgrid.Rows(0).Cells("path").Value)

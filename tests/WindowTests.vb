@@ -8,12 +8,17 @@ Public Class WindowTests
                    IO.Directory.CreateDirectory(IO.Path.Combine(drop, "sub"))
                    Library.CopyTrack(IO.Path.Combine(drop, "sub"), "Queen - Bohemian.mp3")
                    IO.File.WriteAllText(IO.Path.Combine(drop, "notes.txt"), "")
-                   Dim files As New DataObject(DataFormats.FileDrop, New String() {drop, main.DataGridView1.Item("filepath", 0).Value & "a.mp3"})
+                   Dim files As New DataObject(DataFormats.FileDrop, New String() {drop, main.DataGridView1.Item("filepath", 0).Value & "a.mp3", IO.Path.Combine(drop, "notes.txt")})
                    Ui.CallPrivate(main, "DataGridView1_DragDrop", main.DataGridView1, New DragEventArgs(files, 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
                    Assert.Contains(Ui.Dialogs, Function(d) d.Contains("1 tracks added to library.") AndAlso d.Contains("1 duplicates not added"))
                    Dim stored As New musicDataSet
                    Call New musicDataSetTableAdapters.Table1TableAdapter().Fill(stored.Table1)
                    Assert.Equal(2, stored.Table1.Rows.Count)
+
+                   Dim empty As Form1 = Program.Start()
+                   Dim nothingToAdd As New DataObject(DataFormats.FileDrop, New String() {IO.Path.Combine(drop, "notes.txt")})
+                   Ui.CallPrivate(empty, "DataGridView1_DragDrop", empty.DataGridView1, New DragEventArgs(nothingToAdd, 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
+                   Assert.Equal("0 of 0", empty.ToolStripLabel1.Text)
                End Sub)
     End Sub
 
@@ -50,6 +55,9 @@ Public Class WindowTests
                    Ui.CallPrivate(main, "ToolStripButton18_Click", Nothing, EventArgs.Empty)
                    Assert.Equal(3, main.DataGridView1.RowCount)
                    Assert.Contains(main.MusicDataSet.Table1.Rows.Cast(Of DataRow)(), Function(r) r("comment").Equals("kept"))
+                   main.DataGridView1.ClearSelection()
+                   Ui.CallPrivate(main, "ToolStripButton18_Click", Nothing, EventArgs.Empty)
+                   Assert.Equal(3, main.DataGridView1.RowCount)
                End Sub)
     End Sub
 
@@ -62,6 +70,11 @@ Public Class WindowTests
                    Ui.CallPrivate(main, "ToolStripButton18_Click", Nothing, EventArgs.Empty)
                    Assert.Equal(2, main.DataGridView1.RowCount)
                    Assert.True(CBool(main.DataGridView1.Item("playlist", 1).Value))
+
+                   Library.Execute("CREATE TRIGGER refuse BEFORE UPDATE ON table1 BEGIN SELECT RAISE(ABORT, 'library locked'); END")
+                   main.DataGridView1.Item("playlist", 0).Value = True
+                   Ui.CallPrivate(main, "ToolStripButton18_Click", Nothing, EventArgs.Empty)
+                   Assert.Contains(Ui.Dialogs, Function(d) d.Contains("library locked"))
                End Sub)
     End Sub
 
@@ -97,6 +110,9 @@ Public Class WindowTests
                    Dim stopKey As Message = Message.Create(main.Handle, 793, IntPtr.Zero, New IntPtr(13 << 16))
                    Ui.CallPrivate(main, "WndProc", stopKey)
                    Assert.Equal("Play", main.ToolStripButton3.Text)
+                   Dim fromADevice As Message = Message.Create(main.Handle, 793, IntPtr.Zero, New IntPtr(&H800E0000))
+                   Ui.CallPrivate(main, "WndProc", fromADevice)
+                   Assert.Equal("Stop", main.ToolStripButton3.Text)
                End Sub)
     End Sub
 
