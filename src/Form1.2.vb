@@ -47,12 +47,13 @@ Partial Public Class Form1
             ' so the loop below does nothing.
             ReDim strary(sc.Count - 1)
             sc.CopyTo(strary, 0)
-            Array.Sort(strary)
+            Array.Sort(strary, Function(a, b) Integer.Parse(a.Split(",")(0)).CompareTo(Integer.Parse(b.Split(",")(0))))
             For i = 0 To strary.Length - 1
                 Dim s As String = strary(i)
                 ' Each saved entry reads "displayIndex,width,visible,columnIndex". For example,
                 ' "3,175,True,2" puts column 2 at display position 3, 175 pixels wide and visible.
-                ' Sorting the strings orders the entries by their leading display-index text.
+                ' The entries were sorted by their leading display index as a number, so 10 comes
+                ' after 2.
                 Dim values() As String = s.Split(",")
                 Dim readindex As Integer = Integer.Parse(values(3))
                 DataGridView1.Columns(readindex).DisplayIndex = Short.Parse(values(0))

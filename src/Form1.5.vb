@@ -61,7 +61,7 @@ Partial Public Class Form1
 		End If
 
 		If minimode = True Then
-			If (DataGridView1.Item("ArtistDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value > "" And DataGridView1.Item("TitleDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value > "") Then
+			If (DataGridView1.Item("ArtistDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value & "" > "" And DataGridView1.Item("TitleDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value & "" > "") Then
 				Me.Text = DataGridView1.Item("ArtistDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value & " - " & DataGridView1.Item("TitleDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value
 			Else
 				Me.Text = DataGridView1.Item("FilenameDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value

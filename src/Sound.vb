@@ -261,10 +261,10 @@ Partial Public Class Sound
             Bass.BASS_RecordSetInput(My.Settings.recordchannel, BASSInput.BASS_INPUT_ON, 1)
 
             RecordingStatus = "RECORDING"
-            rectitle = "Recorded " & Format(Now, "hh:mm:ss dd/MM/yyyy")
+            rectitle = "Recorded " & Format(Now, "HH:mm:ss dd/MM/yyyy")
 
             'Set the recording title
-            recordfileandpath = My.Settings.mp3path & IO.Path.DirectorySeparatorChar & "MP3LibraryPlayerRecording" & Format(Now, "-dd-MM-yy-hh-mm-ss") & ".mp3"
+            recordfileandpath = My.Settings.mp3path & IO.Path.DirectorySeparatorChar & "MP3LibraryPlayerRecording" & Format(Now, "-dd-MM-yy-HH-mm-ss") & ".mp3"
 
             ' The lone "-" makes lame read audio from standard input, which BASS_Encode_Start
             ' feeds from chan2. The title and path are quoted so spaces in them survive.

@@ -393,7 +393,7 @@ Public Class Effect
                     ' name is shown minus its last four characters. For example, "song.mp3"
                     ' becomes "song". A filename shorter than four characters makes the Mid length
                     ' negative.
-                    If (Form1.DataGridView1.Item("ArtistDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value > "" And Form1.DataGridView1.Item("TitleDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value > "") Then
+                    If (Form1.DataGridView1.Item("ArtistDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value & "" > "" And Form1.DataGridView1.Item("TitleDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value & "" > "") Then
                         text2 = Form1.DataGridView1.Item("ArtistDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value & " - " & Form1.DataGridView1.Item("TitleDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value & " "
                     Else
                         text2 = Mid(Form1.DataGridView1.Item("FilenameDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value, 1, Len(Form1.DataGridView1.Item("FilenameDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value) - 4) & " "
@@ -443,7 +443,7 @@ Public Class Effect
             ElseIf My.Settings.spectrumtext = "USE TRACK TEXT" Then
                 Dim text2 As String = ""
                 If Form1.DataGridView1.RowCount <> 0 Then
-                    If (Form1.DataGridView1.Item("ArtistDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value > "" And Form1.DataGridView1.Item("TitleDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value > "") Then
+                    If (Form1.DataGridView1.Item("ArtistDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value & "" > "" And Form1.DataGridView1.Item("TitleDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value & "" > "") Then
                         text2 = Form1.DataGridView1.Item("ArtistDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value & " - " & Form1.DataGridView1.Item("TitleDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value & " "
                     Else
                         text2 = Mid(Form1.DataGridView1.Item("FilenameDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value, 1, Len(Form1.DataGridView1.Item("FilenameDataGridViewTextBoxColumn", Form1.DataGridView1.CurrentCell.RowIndex).Value) - 4) & " "

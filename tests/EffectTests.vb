@@ -3,6 +3,7 @@ Public Class EffectTests
     <Fact>
     Public Sub EffectWindowLoadsPluginsStepsThroughTheSpectrumDisplaysAndTakesKeys()
         Library.LinkPlugins()
+        Dim text As String = Global.mp3player.My.Settings.spectrumtext
         Dim subfolder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "plugins", "more")
         IO.Directory.CreateDirectory(subfolder)
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "plugins", "RabbitHole.svp"), IO.Path.Combine(subfolder, "Tunnel.svp"), True)
@@ -34,17 +35,20 @@ Public Class EffectTests
                        Next
                        Assert.Equal("Visualization - Spectrum 13 of 14", window.Text)
                        Assert.True(window.Label1.Visible)
-                       Ui.CallPrivate(window, "PictureBox1_MouseDown", window.PictureBox1, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
-                       Assert.Equal("Visualization - Spectrum 12 of 14", window.Text)
+                       Global.mp3player.My.Settings.spectrumtext = "USE TRACK TEXT"
+                       main.DataGridView1.Item("TitleDataGridViewTextBoxColumn", 0).Value = DBNull.Value
                        Ui.CallPrivate(window, "SpectrumTimer_Tick", Nothing, EventArgs.Empty)
                        Dim frame As Image = window.PictureBox1.Image
                        Ui.CallPrivate(window, "SpectrumTimer_Tick", Nothing, EventArgs.Empty)
                        Assert.Throws(Of ArgumentException)(Function() frame.Width)
+                       Ui.CallPrivate(window, "PictureBox1_MouseDown", window.PictureBox1, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                       Assert.Equal("Visualization - Spectrum 12 of 14", window.Text)
 
                        main.ToolStripButton22_Click(Nothing, EventArgs.Empty)
                        Assert.False(window.Visible)
                    End Sub)
         Finally
+            Global.mp3player.My.Settings.spectrumtext = text
             IO.Directory.Delete(subfolder, True)
         End Try
     End Sub
