@@ -385,7 +385,9 @@ nolibrary:
                 End If
             End If
         Catch ex As System.Exception
-
+            If versionsender = "prefs" Then
+                MsgBox("The update check failed: " & ex.Message, MsgBoxStyle.Exclamation, "Update Check")
+            End If
         End Try
 
     End Sub
