@@ -47,12 +47,12 @@ Public Class check
         ' A snapshot of filename, filepath and seq per track. The loop edits filename and
         ' filepath, which are the view's sort keys, so reading the live view would reorder it
         ' mid-loop. Sized by all table rows, which is never fewer than the filtered count.
-        Dim thingy(2, Form1.MusicDataSet.Table1.Rows.Count - 1) As String
+        Dim tracklist(2, Form1.MusicDataSet.Table1.Rows.Count - 1) As String
         Dim index As Integer = 0
         For q = 0 To dv.Count - 1
-            thingy(0, q) = dv(q).Row.Item("filename")
-            thingy(1, q) = dv(q).Row.Item("filepath")
-            thingy(2, q) = dv(q).Row.Item("seq")
+            tracklist(0, q) = dv(q).Row.Item("filename")
+            tracklist(1, q) = dv(q).Row.Item("filepath")
+            tracklist(2, q) = dv(q).Row.Item("seq")
         Next
         For q = 0 To dv.Count - 1
 
@@ -64,7 +64,7 @@ Public Class check
             ProgressBar1.Value = q
             ' filepath must end in "\" because the name is appended directly; every stored path
             ' keeps that trailing backslash.
-            inputfile = thingy(1, q) + thingy(0, q)
+            inputfile = tracklist(1, q) + tracklist(0, q)
 
             Label1.Text = "Checking " + inputfile
 
@@ -110,7 +110,7 @@ WAITFORBUTTON:
                     skipcount = skipcount + 1
                     GoTo SHOWCOUNTS
                 ElseIf buttonclicked = "remove" Then
-                    deletedrows(drcounter) = thingy(2, q)
+                    deletedrows(drcounter) = tracklist(2, q)
                     drcounter = drcounter + 1
                 End If
                 If buttonclicked = "locate" Then
@@ -129,7 +129,7 @@ LOCATEMISSING:
                     End If
                     findfile.Filter = "MP3 Tracks |*.mp3;*.mp3; |iTune Tracks (*.m4a)|*.m4a" ' mp3 and m4a files
                     findfile.FilterIndex = 1
-                    findfile.Title = "Locate track: " + thingy(0, q)
+                    findfile.Title = "Locate track: " + tracklist(0, q)
                     findfile.FileName = ""
                     findfile.Multiselect = False
                     findfile.ShowDialog()
@@ -166,10 +166,10 @@ LOCATEMISSING:
                         Else
                             ' if user has selected a path to use for all subsequent finds, use it
                             If fileselected = False Then
-                                title = path + thingy(0, q)
+                                title = path + tracklist(0, q)
                             End If
                             If My.Computer.FileSystem.FileExists(title) = False Then 'make sure title file in path actually exists
-                                MsgBox("When using 'Use the same folder' option, the file " + thingy(0, q) + vbCrLf + vbCrLf + "could not be located." + vbCrLf + vbCrLf + path, MsgBoxStyle.Information, "Track not found in folder...")
+                                MsgBox("When using 'Use the same folder' option, the file " + tracklist(0, q) + vbCrLf + vbCrLf + "could not be located." + vbCrLf + vbCrLf + path, MsgBoxStyle.Information, "Track not found in folder...")
                                 GoTo WAITFORBUTTON
                             End If
                         End If
@@ -190,7 +190,7 @@ LOCATEMISSING:
 
                         ' path and title okay so go ahead and use them
                         Dim currow As musicdataset.table1row
-                        currow = Form1.MusicDataSet.Table1.FindByseq(thingy(2, q)) ' find it using the sequence number
+                        currow = Form1.MusicDataSet.Table1.FindByseq(tracklist(2, q)) ' find it using the sequence number
                         currow.Item("filename") = filename
                         currow.Item("filepath") = path
                         updatedcount = updatedcount + 1
@@ -214,7 +214,7 @@ REDO:
             '*****************************************************
 NextTrack:
             Dim changedrow As musicdataset.table1row
-            changedrow = Form1.MusicDataSet.Table1.FindByseq(thingy(2, q))
+            changedrow = Form1.MusicDataSet.Table1.FindByseq(tracklist(2, q))
 
             ' The karaoke flag is true exactly when karaoketimes holds a value. It is refreshed
             ' for found, relocated and removed tracks.

@@ -118,7 +118,7 @@ Partial Class Form1
         Me.karaoke = New System.Windows.Forms.DataGridViewCheckBoxColumn()
         Me.cover = New System.Windows.Forms.DataGridViewCheckBoxColumn()
         Me.karaoketimes = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.skillgrid = New System.Windows.Forms.DataGridView()
+        Me.PlaylistGrid = New System.Windows.Forms.DataGridView()
         Me.Artist = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Title = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Path = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -146,7 +146,7 @@ Partial Class Form1
         Me.tTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.skillgrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PlaylistGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Table1BindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Table2BindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -514,17 +514,17 @@ Partial Class Form1
         Me.karaoketimes.Visible = False
         Me.karaoketimes.ReadOnly = True
         '
-        'skillgrid
+        'PlaylistGrid
         '
-        Me.skillgrid.AllowDrop = True
-        Me.skillgrid.AllowUserToDeleteRows = False
-        Me.skillgrid.ColumnHeadersVisible = False
-        Me.skillgrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Artist, Me.Title, Me.Path, Me.Filename, Me.ID, Me.sortorder})
-        Me.skillgrid.ContextMenuStrip = Me.ContextMenuStrip2
-        Me.skillgrid.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.skillgrid.Name = "skillgrid"
-        Me.skillgrid.RowHeadersVisible = False
-        Me.skillgrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.PlaylistGrid.AllowDrop = True
+        Me.PlaylistGrid.AllowUserToDeleteRows = False
+        Me.PlaylistGrid.ColumnHeadersVisible = False
+        Me.PlaylistGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Artist, Me.Title, Me.Path, Me.Filename, Me.ID, Me.sortorder})
+        Me.PlaylistGrid.ContextMenuStrip = Me.ContextMenuStrip2
+        Me.PlaylistGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.PlaylistGrid.Name = "PlaylistGrid"
+        Me.PlaylistGrid.RowHeadersVisible = False
+        Me.PlaylistGrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.Artist.HeaderText = "Artist"
         Me.Artist.Name = "Artist"
         Me.Artist.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
@@ -554,10 +554,10 @@ Partial Class Form1
         Me.TableLayoutPanel2.Controls.Add(Me.Button1, 1, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.Button2, 1, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.PlayListToolStrip, 0, 2)
-        Me.TableLayoutPanel2.Controls.Add(Me.skillgrid, 0, 3)
+        Me.TableLayoutPanel2.Controls.Add(Me.PlaylistGrid, 0, 3)
         Me.TableLayoutPanel2.Controls.Add(Me.playtimelabel, 0, 4)
         Me.TableLayoutPanel2.SetColumnSpan(Me.PlayListToolStrip, 2)
-        Me.TableLayoutPanel2.SetColumnSpan(Me.skillgrid, 2)
+        Me.TableLayoutPanel2.SetColumnSpan(Me.PlaylistGrid, 2)
         Me.TableLayoutPanel2.SetColumnSpan(Me.playtimelabel, 2)
         Me.TableLayoutPanel2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel2.Name = "TableLayoutPanel2"
@@ -675,10 +675,10 @@ Partial Class Form1
         AddHandler Me.ToolStripButton14.Click, AddressOf Me.ToolStripButton14_Click
         AddHandler Me.ToolStripButton16.Click, AddressOf Me.ToolStripButton16_Click
         AddHandler Me.ToolStripButton17.Click, AddressOf Me.ToolStripButton17_Click
-        AddHandler Me.skillgrid.DragDrop, AddressOf Me.skillgrid_DragDrop
-        AddHandler Me.skillgrid.DragEnter, AddressOf Me.skillgrid_DragEnter
-        AddHandler Me.skillgrid.DragOver, AddressOf Me.skillgrid_DragOver
-        AddHandler Me.skillgrid.MouseDown, AddressOf Me.skillgrid_MouseDown
+        AddHandler Me.PlaylistGrid.DragDrop, AddressOf Me.PlaylistGrid_DragDrop
+        AddHandler Me.PlaylistGrid.DragEnter, AddressOf Me.PlaylistGrid_DragEnter
+        AddHandler Me.PlaylistGrid.DragOver, AddressOf Me.PlaylistGrid_DragOver
+        AddHandler Me.PlaylistGrid.MouseDown, AddressOf Me.PlaylistGrid_MouseDown
         AddHandler Me.ResizeBegin, AddressOf Me.Form1_ResizeBegin
         AddHandler Me.Resize, AddressOf Me.Form1_Resize
         AddHandler Me.Shown, AddressOf Me.Form1_Shown
@@ -721,7 +721,7 @@ Partial Class Form1
         AddHandler Me.DataGridView1.DataBindingComplete, AddressOf Me.DataGridView1_DataBindingComplete
         CType(Me.Table2BindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Table1BindingSource, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.skillgrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PlaylistGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
@@ -742,7 +742,7 @@ Partial Class Form1
     Friend WithEvents Table2BindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents Table2TableAdapter As mp3player.musicDataSetTableAdapters.Table2TableAdapter
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents skillgrid As System.Windows.Forms.DataGridView
+    Friend WithEvents PlaylistGrid As System.Windows.Forms.DataGridView
     Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
@@ -916,7 +916,7 @@ Partial Class Form1
     Public SidePanelInUse As String
     Public statuspathnfile As String
     Public watchfolder As System.IO.FileSystemWatcher
-    Public boolvalue As Boolean
+    Public allowaddrows As Boolean
     Public statstext As String
     Public mytooltiptext As String
     Public mytooltiptextpause As String

@@ -354,7 +354,7 @@ Partial Public Class Form1
             player.GetStreamInfo(Track_info)
             drnew.Item("bitrate") = System.Convert.ToString(Track_info.Bitrate)
             drnew.Item("samplerate") = System.Convert.ToString(Track_info.SamplingRate)
-            drnew.Item("tracklength") = Strings.Left(CStr(Format(Track_info.Length.hms.hour, "00")) & ":" & CStr(Format(Track_info.Length.hms.minute, "00")) & ":" & CStr(Format(Track_info.Length.hms.second, "00")), 10)
+            drnew.Item("tracklength") = Strings.Left(Format(Track_info.Length.hms.hour, "00") & ":" & Format(Track_info.Length.hms.minute, "00") & ":" & Format(Track_info.Length.hms.second, "00"), 10)
             drnew.Item("mpegtype") = Strings.Left(System.Convert.ToString(Track_info.Description), 60)
             If CBool(System.Convert.ToString(Track_info.VBR)) = True Then
                 drnew.Item("vbr") = "Variable"

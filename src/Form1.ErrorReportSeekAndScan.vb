@@ -61,7 +61,7 @@ Partial Public Class Form1
 
             Dim TotalMemory As Integer
             Dim AvailableMemory As Integer
-            Dim myini As FileInfo
+            Dim installfolder As FileInfo
             Dim MyInstallDate As String
 
             Try
@@ -127,12 +127,12 @@ Partial Public Class Form1
             Try
                 ' The install date is taken from the creation time of the application folder. If
                 ' formatting fails, the Catch writes the raw value instead.
-                myini = CType(New FileInfo(System.AppDomain.CurrentDomain.BaseDirectory), FileInfo)
-                MyInstallDate = Format(DateTime.Parse(myini.CreationTime), "dd/MM/yyyy HH:mm:ss")
+                installfolder = New FileInfo(System.AppDomain.CurrentDomain.BaseDirectory)
+                MyInstallDate = Format(DateTime.Parse(installfolder.CreationTime), "dd/MM/yyyy HH:mm:ss")
                 errortext = errortext & "Installed: " & MyInstallDate & vbNewLine
             Catch
-                myini = CType(New FileInfo(System.AppDomain.CurrentDomain.BaseDirectory), FileInfo)
-                errortext = errortext & "Installed: " & myini.CreationTime & vbNewLine
+                installfolder = New FileInfo(System.AppDomain.CurrentDomain.BaseDirectory)
+                errortext = errortext & "Installed: " & installfolder.CreationTime & vbNewLine
             End Try
 
 
@@ -185,16 +185,15 @@ Partial Public Class Form1
     End Sub
 
     'SHOW MOUSE CLICK POINT PLAY POSIONINTO TOOL TIP
-    Public Sub MyProrgressBar_mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Public Sub MyProgressBar_mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim displaytext As String
-        Dim displaypercent As Double
-        Dim mylength As Long
+        Dim secondsleft As Double
         Dim passedtime As Double
         Dim myval As Integer
         ' The play button's caption is the playing flag. "Stop" means a stream is playing, so only
         ' then is there a position to cue.
         If ToolStripButton3.Text = "Stop" Then
-            myval = CType(e.X / MyProrgressBar.Width * 100, Integer)
+            myval = CType(e.X / MyProgressBar.Width * 100, Integer)
             Dim position As Long
             Dim length As Long
             Dim Time1 As Double
@@ -204,18 +203,16 @@ Partial Public Class Form1
             ' The bar's Maximum is read as a byte count, because the result is passed to BASS as a
             ' byte position. For example, e.X = 150 on a 300-pixel bar gives myval = 50, so
             ' position is half of Maximum.
-            position = CType(MyProrgressBar.Maximum / 100 * myval, Long)
+            position = CType(MyProgressBar.Maximum / 100 * myval, Long)
             length = BASS_ChannelGetLength(Stream)
-            mylength = CType(position, Long)
             time2 = BASS_ChannelBytes2Seconds(Stream, length)
-            passedtime = BASS_ChannelBytes2Seconds(Stream, mylength)
-            ' Despite its name, this holds the seconds left after the cue point, not a percentage.
-            displaypercent = time2 - passedtime
+            passedtime = BASS_ChannelBytes2Seconds(Stream, position)
+            secondsleft = time2 - passedtime
             displaytext = ""
             ' Display types: 1 is time remaining, 2 is percent remaining, 3 is elapsed time and 4
             ' is elapsed percent. Any other value leaves the cue text empty.
             If trackprogressdislaytype = 1 Then
-                time3 = New TimeSpan(0, 0, CType(displaypercent, Integer))
+                time3 = New TimeSpan(0, 0, CType(secondsleft, Integer))
                 ' Hours are shown only when the time reaches an hour. Shorter times stay as mm:ss.
                 If time3.Hours > 0 Then
                     displaytext = Format(time3.Hours, "##00") & ":" & Format(time3.Minutes, "##00") & ":" & Format(time3.Seconds, "##00")
@@ -235,14 +232,14 @@ Partial Public Class Form1
             End If
             If trackprogressdislaytype = 4 Then displaytext = CType(myval, String) & "%"
             DisplayTime2 = displaytext
-            ToolTip1.SetToolTip(MyProrgressBar, DisplayTime & " > Cue " & displaytext)
+            ToolTip1.SetToolTip(MyProgressBar, DisplayTime & " > Cue " & displaytext)
         Else
-            ToolTip1.SetToolTip(MyProrgressBar, "") ' remove tip
+            ToolTip1.SetToolTip(MyProgressBar, "") ' remove tip
         End If
     End Sub
 
     'jump to any part of progress bar
-    Public Sub MyProrgressBar_mousedown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Public Sub MyProgressBar_mousedown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim myval As Integer
         If ToolStripButton3.Text = "Stop" Then
 
@@ -256,11 +253,11 @@ Partial Public Class Form1
                     loopOn = False
                 End If
             End If
-            myval = CType(e.X / MyProrgressBar.Width * 100, Integer)
-            MyProrgressBar.Value = CType((MyProrgressBar.Maximum - MyProrgressBar.Minimum) / 100 * myval, Integer)
+            myval = CType(e.X / MyProgressBar.Width * 100, Integer)
+            MyProgressBar.Value = CType((MyProgressBar.Maximum - MyProgressBar.Minimum) / 100 * myval, Integer)
             ' This lets the bar repaint at the clicked spot before the seek goes to BASS.
             Application.DoEvents()
-            Dim pos As Long = CType(MyProrgressBar.Maximum / 100 * myval, Long)
+            Dim pos As Long = CType(MyProgressBar.Maximum / 100 * myval, Long)
             BASS_ChannelSetPosition(Stream, pos, BASSMode.BASS_POS_BYTES)
 
             If Form2.AutoScrollToolStripMenuItem.Checked Then
@@ -282,7 +279,7 @@ Partial Public Class Form1
             End If
 
         Else
-            ToolTip1.SetToolTip(MyProrgressBar, "") ' remove tip
+            ToolTip1.SetToolTip(MyProgressBar, "") ' remove tip
         End If
     End Sub
 
@@ -333,8 +330,8 @@ Partial Public Class Form1
         BASS_StreamFree(Stream)
         BASS_StreamFree(decoder)
         BASS_StreamFree(split)
-        MyProrgressBar.Value = MyProrgressBar.Minimum
-        ToolTip1.SetToolTip(MyProrgressBar, "")
+        MyProgressBar.Value = MyProgressBar.Minimum
+        ToolTip1.SetToolTip(MyProgressBar, "")
 
         BASS_ChannelStop(samplechannel)
         sample_loop.Button3.BackColor = Color.White
@@ -370,7 +367,7 @@ Partial Public Class Form1
         End If
 
         ToolStripLabel1.Text = "Searching"
-        MyProrgressBar.Top = ProgressTopMargin
+        MyProgressBar.Top = ProgressTopMargin
         VolumeCtl.Top = VolTopMargin
         fittoolstriphelpitem()
         folderprogress.Text = "Reading folders..."

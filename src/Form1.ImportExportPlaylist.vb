@@ -7,7 +7,7 @@ Partial Public Class Form1
         Dim loadfile As New OpenFileDialog
         Dim plbuff As Integer
         Dim skipcheck As Boolean
-        Dim playname As String
+        Dim extension As String
         Dim droplen As Integer
         Dim newrow As DataRow
         Dim buildstr As String
@@ -16,7 +16,7 @@ Partial Public Class Form1
         Dim found As Boolean
         Dim row As DataRow
         Dim loadrow As DataGridViewRow
-        Dim string1 As String
+        Dim songartist As String
         Dim songtitle As String
         Dim str As String
 
@@ -38,11 +38,11 @@ Partial Public Class Form1
         ' was cancelled.
         If loadfile.FileName = "" Then Exit Sub
 
-        ' playname holds the playlist's extension here. Inside the read loops it is reused for
-        ' each track's extension, after the branch choice at 124 and 201 has already been
-        ' made.
-        playname = LCase(IO.Path.GetExtension(loadfile.FileName))
-        If playname <> ".m3u" And playname <> ".xml" Then
+        ' extension holds the playlist's extension here. Inside the read loops it is reused for
+        ' each track's extension, after the choice between the XML and M3U branches has
+        ' already been made.
+        extension = LCase(IO.Path.GetExtension(loadfile.FileName))
+        If extension <> ".m3u" And extension <> ".xml" Then
             MsgBox("Selected file is Not a play list file that 'MP3 Library Player' can import!", MsgBoxStyle.Information, "Incorrect format...")
             Exit Sub
         End If
@@ -101,10 +101,10 @@ Partial Public Class Form1
         ToolStripLabel2.Text = buildstr
         ' The grid is cleared first so the duplicate check sees only rows of the playlist
         ' being imported.
-        skillgrid.Rows.Clear()
+        PlaylistGrid.Rows.Clear()
 
         skipcheck = False
-        string1 = ""
+        songartist = ""
         plbuff = 0
         droplen = 0
         songtitle = ""
@@ -114,7 +114,7 @@ Partial Public Class Form1
         ' playcnt restarts at 0 so the first imported track gets sortorder 1.
         playcnt = 0
 
-        If playname = ".xml" Then
+        If extension = ".xml" Then
             Using myReader As New StreamReader(loadfile.FileName)
             Dim line As String
 
@@ -127,7 +127,7 @@ Partial Public Class Form1
                 If line.Contains("<key>Location</key>") Then
                     filepath = ""
                     filename = ""
-                    string1 = ""
+                    songartist = ""
                     songtitle = ""
 
                     str = line
@@ -146,8 +146,8 @@ Partial Public Class Form1
                     If plbuff = 0 AndAlso str.Length < 5 Then Continue Do
                     filename = Mid(str, plbuff + 1)
 
-                    playname = LCase(IO.Path.GetExtension(filename))
-                    If playname <> ".mp3" And playname <> ".m4a" Then
+                    extension = LCase(IO.Path.GetExtension(filename))
+                    If extension <> ".mp3" And extension <> ".m4a" Then
                         Continue Do
                     End If
 
@@ -158,7 +158,7 @@ Partial Public Class Form1
                     For Each row In MusicDataSet.Table1.Rows
                         If LCase(row.Item("filename")) = LCase(filename) Then
                             found = True
-                            string1 = row.Item("artist")
+                            songartist = row.Item("artist")
                             songtitle = row.Item("title")
                             filepath = row.Item("filepath")
                             Exit For
@@ -169,8 +169,8 @@ Partial Public Class Form1
                     ' Skips a track already in the grid with the same artist, title, file
                     ' name, path and playlist ID. Continue Do leaves this For Each and moves
                     ' on to the next line of the file.
-                    For Each loadrow In skillgrid.Rows
-                        If LCase(loadrow.Cells("artist").Value) = LCase(string1) Then
+                    For Each loadrow In PlaylistGrid.Rows
+                        If LCase(loadrow.Cells("artist").Value) = LCase(songartist) Then
                             If LCase(loadrow.Cells("title").Value) = LCase(songtitle) Then
                                 If LCase(loadrow.Cells("filename").Value) = LCase(filename) Then
                                     If LCase(loadrow.Cells("path").Value) = LCase(filepath) Then
@@ -186,10 +186,10 @@ Partial Public Class Form1
                     ' sortorder follows the order in which matched tracks appear in the file,
                     ' with no gaps for skipped lines.
                     playcnt = playcnt + 1
-                    skillgrid.Rows.Add(string1, songtitle, filepath, filename, ToolStripLabel2.Text, playcnt)
+                    PlaylistGrid.Rows.Add(songartist, songtitle, filepath, filename, ToolStripLabel2.Text, playcnt)
                     newrow = MusicDataSet.Tables("table2").NewRow
                     newrow.Item("sortorder") = playcnt
-                    newrow.Item("artist") = string1
+                    newrow.Item("artist") = songartist
                     newrow.Item("title") = songtitle
                     newrow.Item("path") = filepath
                     newrow.Item("filename") = filename
@@ -207,7 +207,7 @@ Partial Public Class Form1
             Table2TableAdapter.Update(Me.MusicDataSet.Tables("table2"))
         Else
             Dim exflag As Boolean = False
-            If playname = ".m3u" Then
+            If extension = ".m3u" Then
                 Using myReader As New StreamReader(loadfile.FileName)
                 Dim line As String
 
@@ -236,7 +236,7 @@ Partial Public Class Form1
 
                         filepath = ""
                         filename = ""
-                        string1 = ""
+                        songartist = ""
                         songtitle = ""
 
                         If line = "" Then
@@ -251,8 +251,8 @@ Partial Public Class Form1
                         End If
                         filename = Mid(line, plbuff + 1)
 
-                        playname = LCase(IO.Path.GetExtension(filename))
-                        If playname <> ".mp3" And playname <> ".m4a" Then
+                        extension = LCase(IO.Path.GetExtension(filename))
+                        If extension <> ".mp3" And extension <> ".m4a" Then
                             skipcheck = False
                             Continue Do
                         End If
@@ -261,7 +261,7 @@ Partial Public Class Form1
                         For Each row In MusicDataSet.Table1.Rows
                             If LCase(row.Item("filename")) = LCase(filename) Then
                                 found = True
-                                string1 = row.Item("artist")
+                                songartist = row.Item("artist")
                                 songtitle = row.Item("title")
                                 filepath = row.Item("filepath")
                                 Exit For
@@ -272,8 +272,8 @@ Partial Public Class Form1
                             Continue Do
                         End If
 
-                        For Each loadrow In skillgrid.Rows
-                            If LCase(loadrow.Cells("artist").Value) = LCase(string1) Then
+                        For Each loadrow In PlaylistGrid.Rows
+                            If LCase(loadrow.Cells("artist").Value) = LCase(songartist) Then
                                 If LCase(loadrow.Cells("title").Value) = LCase(songtitle) Then
                                     If LCase(loadrow.Cells("filename").Value) = LCase(filename) Then
                                         If LCase(loadrow.Cells("path").Value) = LCase(filepath) Then
@@ -288,10 +288,10 @@ Partial Public Class Form1
                         Next
 
                         playcnt = playcnt + 1
-                        skillgrid.Rows.Add(string1, songtitle, filepath, filename, ToolStripLabel2.Text, playcnt)
+                        PlaylistGrid.Rows.Add(songartist, songtitle, filepath, filename, ToolStripLabel2.Text, playcnt)
                         newrow = MusicDataSet.Tables("table2").NewRow
                         newrow.Item("sortorder") = playcnt
-                        newrow.Item("artist") = string1
+                        newrow.Item("artist") = songartist
                         newrow.Item("title") = songtitle
                         newrow.Item("path") = filepath
                         newrow.Item("filename") = filename
@@ -332,23 +332,23 @@ Partial Public Class Form1
         End If
 
 
-        Dim loadfile As New FolderBrowserDialog
-        Dim music As String
+        Dim exportfolder As New FolderBrowserDialog
+        Dim exportfile As String
         Dim i As Object
         Dim writeexport As String
 
-        loadfile.ShowNewFolderButton = True
-        loadfile.Description = "Select a Play List Exported Folder..."
+        exportfolder.ShowNewFolderButton = True
+        exportfolder.Description = "Select a Play List Exported Folder..."
 
         If My.Settings.mp3path = "" Then
-            loadfile.SelectedPath = Environment.GetFolderPath(Environment.SpecialFolder.Personal).ToString
+            exportfolder.SelectedPath = Environment.GetFolderPath(Environment.SpecialFolder.Personal).ToString
         Else
-            loadfile.SelectedPath = My.Settings.mp3path
+            exportfolder.SelectedPath = My.Settings.mp3path
         End If
 
-        If loadfile.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+        If exportfolder.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
-        If loadfile.SelectedPath = "" Then
+        If exportfolder.SelectedPath = "" Then
             Exit Sub
         End If
 
@@ -356,21 +356,21 @@ Partial Public Class Form1
         ' entry.
         writeexport = "#EXTM3U" & vbCrLf & vbCrLf
 
-        For i = 0 To skillgrid.RowCount - 1
+        For i = 0 To PlaylistGrid.RowCount - 1
             ' Rows with an empty file name are left out of the export.
-            If skillgrid.Rows(i).Cells("filename").Value = "" Then Continue For
+            If PlaylistGrid.Rows(i).Cells("filename").Value = "" Then Continue For
             ' -1 is the usual M3U value for an unknown duration.
-            writeexport = writeexport & "#EXTINF:-1, " & skillgrid.Rows(i).Cells("artist").Value & " - " & skillgrid.Rows(i).Cells("title").Value & vbCrLf
+            writeexport = writeexport & "#EXTINF:-1, " & PlaylistGrid.Rows(i).Cells("artist").Value & " - " & PlaylistGrid.Rows(i).Cells("title").Value & vbCrLf
             ' path and filename are joined with no separator added, so a stored path must end
             ' with a backslash to give a full file path.
-            writeexport = writeexport & skillgrid.Rows(i).Cells("path").Value & skillgrid.Rows(i).Cells("filename").Value & vbCrLf & vbCrLf
+            writeexport = writeexport & PlaylistGrid.Rows(i).Cells("path").Value & PlaylistGrid.Rows(i).Cells("filename").Value & vbCrLf & vbCrLf
         Next
 
         ' The file is named after the playlist, and an existing file of that name is
         ' overwritten.
-        music = loadfile.SelectedPath & IO.Path.DirectorySeparatorChar & ToolStripLabel2.Text & ".m3u"
+        exportfile = exportfolder.SelectedPath & IO.Path.DirectorySeparatorChar & ToolStripLabel2.Text & ".m3u"
         Try
-            Using sw As New StreamWriter(music)
+            Using sw As New StreamWriter(exportfile)
                 sw.Write(writeexport)
                 sw.Close()
             End Using

@@ -168,8 +168,8 @@ Partial Public Class Form1
 
         'check form will fit on screen
         Call sizetofit()
-        'check columns fit into grid view
-        Call fred()
+        'watch the music folder for new tracks
+        Call WatchMusicFolder()
 
         player = New ZPlay
 
@@ -205,7 +205,7 @@ Partial Public Class Form1
         dv1.Sort = "ID"
         If (dv1.Count <> 0) Then
             For i = 0 To dv1.Count - 1
-                If CBool(Not dv1.Item(i).Row("ID") = lastID) Then
+                If Not dv1.Item(i).Row("ID") = lastID Then
                     ListBox1.Items.Add(dv1.Item(i).Row("ID"))
                     lastID = CStr(dv1.Item(i).Row("ID"))
                 End If
@@ -294,29 +294,29 @@ Partial Public Class Form1
         PhaserEffectSelected = "Default"
 
         'make sure autosized progressbar is aligned
-        MyProrgressBar.AutoSize = False
-        MyProrgressBar.Dock = DockStyle.None
-        MyProrgressBar.Anchor = AnchorStyles.None
-        MyProrgressBar.Minimum = 0
-        MyProrgressBar.Maximum = 100
-        MyProrgressBar.BackColor = Color.LightBlue
-        MyProrgressBar.Name = "MyProgressBar"
-        MyProrgressBar.TabStop = False
-        MyProrgressBar.ForeColor = Color.GreenYellow ' is better on the yellow/blue scheme
-        MyProrgressBar.Cursor = Cursors.Hand
-        MyProrgressBar.Height = 10
-        MyProrgressBar.Width = 100
-        MyProrgressBar.Step = 1
-        MyProrgressBar.Style = ProgressBarStyle.Continuous
+        MyProgressBar.AutoSize = False
+        MyProgressBar.Dock = DockStyle.None
+        MyProgressBar.Anchor = AnchorStyles.None
+        MyProgressBar.Minimum = 0
+        MyProgressBar.Maximum = 100
+        MyProgressBar.BackColor = Color.LightBlue
+        MyProgressBar.Name = "MyProgressBar"
+        MyProgressBar.TabStop = False
+        MyProgressBar.ForeColor = Color.GreenYellow ' is better on the yellow/blue scheme
+        MyProgressBar.Cursor = Cursors.Hand
+        MyProgressBar.Height = 10
+        MyProgressBar.Width = 100
+        MyProgressBar.Step = 1
+        MyProgressBar.Style = ProgressBarStyle.Continuous
         ' This Size replaces the Height of 10 set above, so the bar ends up 100 by 4.
-        MyProrgressBar.Size = New System.Drawing.Size(100, 4)
+        MyProgressBar.Size = New System.Drawing.Size(100, 4)
 
         'Insert the progressbar into toolstrap
         'below seems to fix progressbar (which by default is rather odd)
-        ToolStrip1.Items.Insert(9, New ToolStripControlHost(MyProrgressBar))
+        ToolStrip1.Items.Insert(9, New ToolStripControlHost(MyProgressBar))
 
-        AddHandler MyProrgressBar.MouseDown, AddressOf MyProrgressBar_mousedown
-        AddHandler MyProrgressBar.MouseMove, AddressOf MyProrgressBar_mousemove
+        AddHandler MyProgressBar.MouseDown, AddressOf MyProgressBar_mousedown
+        AddHandler MyProgressBar.MouseMove, AddressOf MyProgressBar_mousemove
 
         'handle any unhandled excepts in a try/catch might miss
         'it is more robust form error handler to the mix

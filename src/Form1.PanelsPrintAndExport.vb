@@ -31,9 +31,9 @@ Partial Public Class Form1
         If myresult = vbNo Then Exit Sub
 
         ' Commits any pending cell edit before rows are compared and removed.
-        skillgrid.EndEdit()
-        skillgrid.Update()
-        skillgrid.Refresh()
+        PlaylistGrid.EndEdit()
+        PlaylistGrid.Update()
+        PlaylistGrid.Refresh()
         Application.DoEvents()
 
         ' The seq values are gathered first and the rows deleted afterwards, so Table2.Rows is not
@@ -42,15 +42,15 @@ Partial Public Class Form1
         Dim skipcnt As Integer = 0
         ' Rows are walked from the end because each one is removed by index inside the loop.
         ' Starting at Count - 2 leaves the last grid row untouched.
-        For I = skillgrid.Rows.Count - 2 To 0 Step -1
+        For I = PlaylistGrid.Rows.Count - 2 To 0 Step -1
             ' Only the first Table2 row of this playlist not yet taken that matches artist, title,
             ' path and filename is taken, and playcnt drops by one per match.
             For Each pd In MusicDataSet.Table2.Rows
                 If pd("ID") = ToolStripLabel2.Text AndAlso Array.IndexOf(skiparray, CInt(pd("seq"))) < 0 Then
-                    If pd("artist") = skillgrid.Rows(I).Cells("artist").Value Then
-                        If pd("title") = skillgrid.Rows(I).Cells("title").Value Then
-                            If pd("path") = skillgrid.Rows(I).Cells("path").Value Then
-                                If pd("filename") = skillgrid.Rows(I).Cells("filename").Value Then
+                    If pd("artist") = PlaylistGrid.Rows(I).Cells("artist").Value Then
+                        If pd("title") = PlaylistGrid.Rows(I).Cells("title").Value Then
+                            If pd("path") = PlaylistGrid.Rows(I).Cells("path").Value Then
+                                If pd("filename") = PlaylistGrid.Rows(I).Cells("filename").Value Then
                                     skipcnt = skipcnt + 1
                                     skiparray(skipcnt) = pd("seq")
                                     playcnt = playcnt - 1
@@ -62,7 +62,7 @@ Partial Public Class Form1
                 End If
             Next
 
-            skillgrid.Rows.Remove(skillgrid.Rows(I))
+            PlaylistGrid.Rows.Remove(PlaylistGrid.Rows(I))
         Next
 
         ' Slot 0 is never filled because skipcnt is incremented before each store, so trimming to
@@ -72,19 +72,19 @@ Partial Public Class Form1
             ' Nothing compares as 0 for Integer, so slot 0 and any seq equal to 0 are skipped
             ' here.
             If skiparray(I) <> Nothing Then
-                Dim table1rowx As musicDataSet.Table2Row = MusicDataSet.Table2.FindByseq(skiparray(I))
+                Dim playlistrow As musicDataSet.Table2Row = MusicDataSet.Table2.FindByseq(skiparray(I))
                 ' A seq that can no longer be found, or a row that fails to delete, is ignored so
                 ' the remaining deletions still go ahead.
                 Try
-                    table1rowx.Delete()
+                    playlistrow.Delete()
                 Catch
                 End Try
             End If
         Next
 
 
-        skillgrid.Update()
-        skillgrid.Refresh()
+        PlaylistGrid.Update()
+        PlaylistGrid.Refresh()
         Application.DoEvents()
         Me.Validate()
         Table2BindingSource.EndEdit()

@@ -111,7 +111,7 @@ Partial Public Class Form1
         If ToolStripButton3.Text = "Play" Then
             Timer1.Enabled = False
             Try
-                MyProrgressBar.Value = 0
+                MyProgressBar.Value = 0
             Catch
             End Try
         Else
@@ -119,7 +119,7 @@ Partial Public Class Form1
                 ' Value holds the byte position, so the percentage modes assume Maximum is the
                 ' track length in bytes. If Value exceeds Maximum the setter throws, and the Catch
                 ' skips this tick's display update.
-                MyProrgressBar.Value = Bass.BASS_ChannelGetPosition(stream, BASSMode.BASS_POS_BYTES) 'the progress bar moves
+                MyProgressBar.Value = Bass.BASS_ChannelGetPosition(stream, BASSMode.BASS_POS_BYTES) 'the progress bar moves
                 Dim total = Bass.BASS_ChannelGetLength(stream)
                 Dim current = Bass.BASS_ChannelGetPosition(stream)
                 Dim ctotalTime As [Double] = Bass.BASS_ChannelBytes2Seconds(stream, total)
@@ -138,7 +138,7 @@ Partial Public Class Form1
                 If trackprogressdislaytype = 2 Then
                     ' The elapsed share is truncated before subtracting, e.g. 2,500,000 of
                     ' 10,000,000 bytes gives "Remaining 75%".
-                    DisplayTime = "Remaining " & 100 - CInt(Math.Truncate((MyProrgressBar.Value / MyProrgressBar.Maximum) * 100)) & "%"
+                    DisplayTime = "Remaining " & 100 - CInt(Math.Truncate((MyProgressBar.Value / MyProgressBar.Maximum) * 100)) & "%"
 
                 End If
                 If trackprogressdislaytype = 3 Then
@@ -150,18 +150,18 @@ Partial Public Class Form1
                     End If
                 End If
                 If trackprogressdislaytype = 4 Then
-                    DisplayTime = "Elapsed " & CInt(Math.Truncate((MyProrgressBar.Value / MyProrgressBar.Maximum) * 100)) & "%"
+                    DisplayTime = "Elapsed " & CInt(Math.Truncate((MyProgressBar.Value / MyProgressBar.Maximum) * 100)) & "%"
                 End If
                 ' If the display type is not 1 to 4, the previous DisplayTime is shown unchanged.
                 ToolStripStatusLabel2.Text = DisplayTime
-                ToolTip1.SetToolTip(MyProrgressBar, DisplayTime & " > Cue " & DisplayTime2)
+                ToolTip1.SetToolTip(MyProgressBar, DisplayTime & " > Cue " & DisplayTime2)
             Catch
             End Try
             If Bass.BASS_ChannelIsActive(stream) = BASSActive.BASS_ACTIVE_STOPPED Then 'when the track reaches the end or the stop button was pressed the gui gets updated
                 Form2.ScrollTimer.Interval = 3000
 
-                MyProrgressBar.Value = MyProrgressBar.Minimum
-                ToolTip1.SetToolTip(MyProrgressBar, "")
+                MyProgressBar.Value = MyProgressBar.Minimum
+                ToolTip1.SetToolTip(MyProgressBar, "")
                 ToolStripStatusLabel2.Text = ""
                 Bass.BASS_StreamFree(stream)
                 Bass.BASS_StreamFree(decoder)
@@ -297,8 +297,8 @@ Partial Public Class Form1
             ' The handle is cleared so later calls do not act on the freed stream.
             Stream = 0
             Timer1.Enabled = False
-            MyProrgressBar.Value = MyProrgressBar.Minimum
-            ToolTip1.SetToolTip(MyProrgressBar, "")
+            MyProgressBar.Value = MyProgressBar.Minimum
+            ToolTip1.SetToolTip(MyProgressBar, "")
             TrackPlaying = ""
             playingBPM = 0
             ToolStripButton3.Text = "Play"
@@ -466,8 +466,8 @@ Partial Public Class Form1
             Bass.BASS_StreamFree(split)
             Stream = 0
             Timer1.Enabled = False
-            MyProrgressBar.Value = MyProrgressBar.Minimum
-            ToolTip1.SetToolTip(MyProrgressBar, "")
+            MyProgressBar.Value = MyProgressBar.Minimum
+            ToolTip1.SetToolTip(MyProgressBar, "")
             TrackPlaying = ""
             playingBPM = 0
             ToolStripButton3.Text = "Play"

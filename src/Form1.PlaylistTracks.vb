@@ -53,9 +53,9 @@ Partial Public Class Form1
 
         If ToolStripLabel2.Text = "" Then Exit Sub
 
-        If skillgrid.Rows.Count <= 0 Then Exit Sub
-        skillgrid.Update()
-        skillgrid.Refresh()
+        If PlaylistGrid.Rows.Count <= 0 Then Exit Sub
+        PlaylistGrid.Update()
+        PlaylistGrid.Refresh()
         Application.DoEvents()
 
         Dim irow As DataGridViewRow
@@ -70,15 +70,15 @@ Partial Public Class Form1
 
         Dim seqremIdx As Integer = 0
 
-        For i = skillgrid.SelectedRows.Count - 1 To 0 Step -1   ' update the data sourc e before you delete the rows
+        For i = PlaylistGrid.SelectedRows.Count - 1 To 0 Step -1   ' update the data sourc e before you delete the rows
             For Each q In MusicDataSet.Table2.Rows
                 ' Only records under the playlist name shown in ToolStripLabel2 and not yet taken are
                 ' matched. The first full match ends the scan, so each selected row removes one record.
                 If q.Item("ID") = ToolStripLabel2.Text AndAlso Array.IndexOf(seqrem, CInt(q.Item("seq"))) < 0 Then
-                    If q.Item("artist") = skillgrid.SelectedRows(i).Cells.Item("artist").Value Then
-                        If q.Item("title") = skillgrid.SelectedRows(i).Cells.Item("title").Value Then
-                            If q.Item("path") = skillgrid.SelectedRows(i).Cells.Item("path").Value Then
-                                If q.Item("filename") = skillgrid.SelectedRows(i).Cells.Item("filename").Value Then
+                    If q.Item("artist") = PlaylistGrid.SelectedRows(i).Cells.Item("artist").Value Then
+                        If q.Item("title") = PlaylistGrid.SelectedRows(i).Cells.Item("title").Value Then
+                            If q.Item("path") = PlaylistGrid.SelectedRows(i).Cells.Item("path").Value Then
+                                If q.Item("filename") = PlaylistGrid.SelectedRows(i).Cells.Item("filename").Value Then
 
                                     ' Raised before the store, so the first sequence number goes
                                     ' into slot 1 and slot 0 stays 0.
@@ -95,7 +95,7 @@ Partial Public Class Form1
                 End If
             Next
             Try  ' remove rows but ignore any errors if the fucker just does not delete
-                skillgrid.Rows.Remove(skillgrid.SelectedRows(i))
+                PlaylistGrid.Rows.Remove(PlaylistGrid.SelectedRows(i))
             Catch
             End Try
 
@@ -123,8 +123,8 @@ Partial Public Class Form1
         Next
 
 
-        skillgrid.Update()
-        skillgrid.Refresh()
+        PlaylistGrid.Update()
+        PlaylistGrid.Refresh()
         Application.DoEvents()
 
         ' A DataView skips rows marked deleted by default, so only the remaining tracks of this
@@ -142,8 +142,8 @@ Partial Public Class Form1
         ' others as 1, 2, 3.
         Dim codecount As Integer = 1
         Dim rowcnt As Integer
-        rowcnt = skillgrid.Rows.Count
-        For Each irow In skillgrid.Rows
+        rowcnt = PlaylistGrid.Rows.Count
+        For Each irow In PlaylistGrid.Rows
             irow.Cells("sortorder").Value = codecount
 
             view.Item(codecount - 1).Row.Item("sortorder") = codecount
@@ -226,7 +226,7 @@ jump:
 
 
         Dim row As DataGridViewRow
-        For Each row In skillgrid.Rows ' now loop trhough the playlist and check off these tracks.
+        For Each row In PlaylistGrid.Rows ' now loop trhough the playlist and check off these tracks.
             ' The first playlist row with an empty artist or filename ends the scan, and later
             ' rows are not marked.
             If row.Cells("artist").Value Is Nothing Then Exit For
@@ -302,7 +302,7 @@ jump:
 
             ' Skips a track only when artist, title, filename, path and playlist ID all match an
             ' existing row.
-            For Each row In skillgrid.Rows ' if track already in playlist skip
+            For Each row In PlaylistGrid.Rows ' if track already in playlist skip
                 If row.Cells("artist").Value = view(rowIdx).Row.Item("artist") Then
                     If row.Cells("title").Value = view(rowIdx).Row.Item("title") Then
                         If row.Cells("filename").Value = view(rowIdx).Row.Item("filename") Then
@@ -321,7 +321,7 @@ jump:
             playcnt += 1
             ' Values are positional and must follow the grid's column order: artist, title, path,
             ' filename, ID, sortorder.
-            skillgrid.Rows.Add(view(rowIdx).Row.Item("artist"), view(rowIdx).Row.Item("title"), view(rowIdx).Row.Item("filepath"), view(rowIdx).Row.Item("filename"), ToolStripLabel2.Text, playcnt)
+            PlaylistGrid.Rows.Add(view(rowIdx).Row.Item("artist"), view(rowIdx).Row.Item("title"), view(rowIdx).Row.Item("filepath"), view(rowIdx).Row.Item("filename"), ToolStripLabel2.Text, playcnt)
 
             irow = MusicDataSet.Tables("table2").NewRow
             irow("sortorder") = playcnt
@@ -348,22 +348,22 @@ skiptrack:
     End Sub
 
 
-    Private Sub skillgrid_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub PlaylistGrid_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
         ' The mouse locations are relative to the screen, so they must be 
         ' converted to client coordinates. 
 
         Dim clientPoint As Point = _
-                        Me.skillgrid.PointToClient(New Point(e.X, e.Y))
+                        Me.PlaylistGrid.PointToClient(New Point(e.X, e.Y))
 
         ' Get the row index of the item the mouse is below. 
-        Dim hitRowIndex As Integer = skillgrid.HitTest(clientPoint.X, clientPoint.Y).RowIndex
+        Dim hitRowIndex As Integer = PlaylistGrid.HitTest(clientPoint.X, clientPoint.Y).RowIndex
 
         ' A drop outside any row is ignored.
-        If hitRowIndex < 0 Or hitRowIndex >= Me.skillgrid.Rows.Count Then
+        If hitRowIndex < 0 Or hitRowIndex >= Me.PlaylistGrid.Rows.Count Then
             Exit Sub
         End If
 
-        Dim rowIndexFromMouseDown As DataGridViewRow = Me.skillgrid.Rows(hitRowIndex)
+        Dim rowIndexFromMouseDown As DataGridViewRow = Me.PlaylistGrid.Rows(hitRowIndex)
 
         Dim rowToMove As DataGridViewRow = CType(e.Data. _
                GetData(GetType(DataGridViewRow)), DataGridViewRow)
@@ -374,8 +374,8 @@ skiptrack:
             ' The target's index is read after the removal, so the moved row lands just above the
             ' target row. For example, dragging row 0 onto row 2 inserts it at index 1, and
             ' dragging row 3 onto row 1 inserts it at index 1.
-            skillgrid.Rows.RemoveAt(rowToMove.Index)
-            skillgrid.Rows.Insert(rowIndexFromMouseDown.Index, rowToMove)
+            PlaylistGrid.Rows.RemoveAt(rowToMove.Index)
+            PlaylistGrid.Rows.Insert(rowIndexFromMouseDown.Index, rowToMove)
 
             ' Every stored record of this playlist is marked deleted and then rewritten from the
             ' grid's new order, so Update sends deletes and inserts rather than in-place edits.
@@ -387,8 +387,8 @@ skiptrack:
 
             Dim codecount As Integer = 1
             Dim rowcnt As Integer
-            rowcnt = skillgrid.Rows.Count
-            For Each irow As DataGridViewRow In skillgrid.Rows
+            rowcnt = PlaylistGrid.Rows.Count
+            For Each irow As DataGridViewRow In PlaylistGrid.Rows
                 Dim row As DataRow
                 row = MusicDataSet.Tables("table2").NewRow
                 row("sortorder") = codecount
@@ -414,48 +414,48 @@ skiptrack:
     End Sub
 
 
-    Private Sub skillgrid_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub PlaylistGrid_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
         ' Only a dragged playlist row is taken. Copy must match the effect allowed by DoDragDrop,
         ' or DragDrop is not raised.
         If e.Data.GetDataPresent(GetType(DataGridViewRow)) Then e.Effect = DragDropEffects.Copy
     End Sub
 
-    Private Sub skillgrid_DragOver(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub PlaylistGrid_DragOver(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
         e.Effect = DragDropEffects.Copy
 
         ' Scrolls up one row per DragOver event while the pointer is within 84 pixels of the
         ' grid's top, and down within 10 pixels of its bottom.
-        If e.Y <= PointToScreen(New Point(skillgrid.Location.X, skillgrid.Location.Y)).Y + 84 Then
-            If skillgrid.FirstDisplayedScrollingRowIndex > 0 Then
-                skillgrid.FirstDisplayedScrollingRowIndex -= 1
+        If e.Y <= PointToScreen(New Point(PlaylistGrid.Location.X, PlaylistGrid.Location.Y)).Y + 84 Then
+            If PlaylistGrid.FirstDisplayedScrollingRowIndex > 0 Then
+                PlaylistGrid.FirstDisplayedScrollingRowIndex -= 1
             End If
         End If
 
-        If e.Y >= PointToScreen(New Point(skillgrid.Location.X + skillgrid.Width, skillgrid.Location.Y + skillgrid.Height)).Y - 10 Then
+        If e.Y >= PointToScreen(New Point(PlaylistGrid.Location.X + PlaylistGrid.Width, PlaylistGrid.Location.Y + PlaylistGrid.Height)).Y - 10 Then
             ' Never scrolls past the last row.
-            If skillgrid.FirstDisplayedScrollingRowIndex >= 0 AndAlso skillgrid.FirstDisplayedScrollingRowIndex < skillgrid.Rows.Count - 1 Then
-                skillgrid.FirstDisplayedScrollingRowIndex += 1
+            If PlaylistGrid.FirstDisplayedScrollingRowIndex >= 0 AndAlso PlaylistGrid.FirstDisplayedScrollingRowIndex < PlaylistGrid.Rows.Count - 1 Then
+                PlaylistGrid.FirstDisplayedScrollingRowIndex += 1
             End If
         End If
 
     End Sub
 
-    Private Sub skillgrid_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub PlaylistGrid_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Dim hitTestInfo As DataGridView.HitTestInfo
 
             ' Get the row index of the item the mouse is below. 
-            hitTestInfo = skillgrid.HitTest(e.X, e.Y)
+            hitTestInfo = PlaylistGrid.HitTest(e.X, e.Y)
 
             ' A header click gives index -1 and starts no drag.
             If hitTestInfo.RowIndex >= 0 Then
                 ' Remember the point where the mouse down occurred.  
                 Dim rowToDrag As DataGridViewRow = _
-                    skillgrid.Rows(hitTestInfo.RowIndex)
+                    PlaylistGrid.Rows(hitTestInfo.RowIndex)
 
                 If Not (rowToDrag Is Nothing) Then
                     ' DoDragDrop returns only once the drop ends.
-                    skillgrid.DoDragDrop(rowToDrag, _
+                    PlaylistGrid.DoDragDrop(rowToDrag, _
                         DragDropEffects.Copy)
                 End If
             End If
@@ -509,9 +509,9 @@ skiptrack:
         ttlwidth += ToolStripComboBox1.Margin.Left
         ttlwidth += ToolStripComboBox1.Margin.Right
 
-        ttlwidth += MyProrgressBar.Width
-        ttlwidth += MyProrgressBar.Margin.Left
-        ttlwidth += MyProrgressBar.Margin.Right
+        ttlwidth += MyProgressBar.Width
+        ttlwidth += MyProgressBar.Margin.Left
+        ttlwidth += MyProgressBar.Margin.Right
 
         ttlwidth += VolumeCtl.Width
         ttlwidth += VolumeCtl.Margin.Left

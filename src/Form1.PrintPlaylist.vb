@@ -10,9 +10,9 @@ Partial Public Class Form1
         PlayTime = New TimeSpan
         Dim row As DataGridViewRow
         ' These columns exist only for the preview and are removed once it returns.
-        skillgrid.Columns.Add("Length", "Length")
-        skillgrid.Columns.Add("BPM", "  BPM")
-        For Each row In skillgrid.Rows
+        PlaylistGrid.Columns.Add("Length", "Length")
+        PlaylistGrid.Columns.Add("BPM", "  BPM")
+        For Each row In PlaylistGrid.Rows
             ' The loop stops at the first row with an empty artist or filename, so later rows get
             ' no length or tempo and add no playing time.
             If row.Cells("artist").Value Is Nothing Then Exit For
@@ -80,23 +80,23 @@ Partial Public Class Form1
         printer.ColumnWidths.Add("Length", 60)
         printer.ColumnWidths.Add("BPM", 40)
         If My.MySettings.Default.printbackground = False Then
-            For i As Integer = 0 To skillgrid.Columns.Count - 1
+            For i As Integer = 0 To PlaylistGrid.Columns.Count - 1
                 ' The style is cloned so recolouring it leaves the grid's own default style
                 ' unchanged.
-                printer.ColumnStyles(skillgrid.Columns.Item(i).Name) = skillgrid.DefaultCellStyle.Clone
-                printer.ColumnStyles(skillgrid.Columns.Item(i).Name).backcolor = Color.White
-                printer.ColumnStyles(skillgrid.Columns.Item(i).Name).forecolor = Color.Black
+                printer.ColumnStyles(PlaylistGrid.Columns.Item(i).Name) = PlaylistGrid.DefaultCellStyle.Clone
+                printer.ColumnStyles(PlaylistGrid.Columns.Item(i).Name).backcolor = Color.White
+                printer.ColumnStyles(PlaylistGrid.Columns.Item(i).Name).forecolor = Color.Black
             Next
         End If
-        If Not printer.ColumnStyles.ContainsKey("BPM") Then printer.ColumnStyles("BPM") = skillgrid.DefaultCellStyle.Clone
-        printer.ColumnStyles(skillgrid.Columns("BPM").Name).Alignment = DataGridViewContentAlignment.MiddleRight
+        If Not printer.ColumnStyles.ContainsKey("BPM") Then printer.ColumnStyles("BPM") = PlaylistGrid.DefaultCellStyle.Clone
+        printer.ColumnStyles(PlaylistGrid.Columns("BPM").Name).Alignment = DataGridViewContentAlignment.MiddleRight
         printer.Footer = "MP3 Library Player - Version " & My.Application.Info.Version.ToString
         printer.FooterSpacing = 50
         printer.FooterFont = New Font(New FontFamily("Tahoma"), 10, FontStyle.Regular)
         printer.FooterAlignment = StringAlignment.Near
-        printer.PrintPreviewDataGridView(skillgrid)
-        skillgrid.Columns.Remove("Length")
-        skillgrid.Columns.Remove("BPM")
+        printer.PrintPreviewDataGridView(PlaylistGrid)
+        PlaylistGrid.Columns.Remove("Length")
+        PlaylistGrid.Columns.Remove("BPM")
         row.Dispose()
     End Sub
 End Class

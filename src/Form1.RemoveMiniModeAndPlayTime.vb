@@ -137,7 +137,7 @@ Partial Public Class Form1
 
         Dim i As Integer
         Dim row As musicDataSet.Table1Row
-        Dim NoMatchToPatch As Boolean
+        Dim NoPathToMatch As Boolean
         Dim NoFilenameToMatch As Boolean
 
         For i = 0 To arr1.GetUpperBound(0)
@@ -147,17 +147,17 @@ Partial Public Class Form1
             'if you want to remove the music from disk
             If DialogResult.ToString() = "No" Then
 
-                NoMatchToPatch = False
+                NoPathToMatch = False
                 NoFilenameToMatch = False
 
                 ' Reading a null column on a typed row throws, so an exception here is treated the
                 ' same as a blank path.
                 Try
                     If IsDBNull(row.filepath) Or row.filepath = "" Then
-                        NoMatchToPatch = True
+                        NoPathToMatch = True
                     End If
                 Catch ex As Exception
-                    NoMatchToPatch = True
+                    NoPathToMatch = True
                 End Try
 
                 Try
@@ -179,7 +179,7 @@ Partial Public Class Form1
 
                     Dim response As MsgBoxResult
 
-                    If NoMatchToPatch Then
+                    If NoPathToMatch Then
 
                         If NoFilenameToMatch Then
                             response = MessageBox.Show("Library Track PATH and FILENAME not valid, unable to match with physical file to delete." + vbNewLine + "Remove the track from library anyway?", "Error deleting MP3 from disk...", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
@@ -340,8 +340,7 @@ Partial Public Class Form1
                 If buff.Length > 0 Then
                     player.PushDataToStream(buff, buff.Length)
                 Else
-                    Dim buffe As Byte() = Nothing
-                    player.PushDataToStream(buffe, 0)
+                    player.PushDataToStream(Nothing, 0)
                 End If
 
             Case libZPlay.TCallbackMessage.MsgNextSongAsync
@@ -357,7 +356,7 @@ Partial Public Class Form1
     Public Sub ToolStripButton19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'full screen show template highlights
 
-        MyProrgressBar.Top = ProgressTopMargin
+        MyProgressBar.Top = ProgressTopMargin
         VolumeCtl.Top = VolTopMargin
 
 
@@ -374,7 +373,7 @@ Partial Public Class Form1
         If SplitContainer1.Panel2.Controls.Contains(Form2) Then
             SplitContainer1.Panel2.Controls.Add(DataGridView1)
             Form2.Close()
-            MyProrgressBar.Top = ProgressTopMargin
+            MyProgressBar.Top = ProgressTopMargin
             VolumeCtl.Top = VolTopMargin
         Else
             ' Clear takes DataGridView1 out of the panel without disposing it, so the other branch
@@ -387,7 +386,7 @@ Partial Public Class Form1
             Form2.Dock = DockStyle.Fill
             Form2.Show()
 
-            MyProrgressBar.Top = ProgressTopMargin
+            MyProgressBar.Top = ProgressTopMargin
             VolumeCtl.Top = VolTopMargin
         End If
     End Sub
@@ -439,7 +438,7 @@ Partial Public Class Form1
 
             ' This 30 pixel shrink is undone by the +30 when leaving mini mode, so the two must
             ' stay paired.
-            MyProrgressBar.Width = MyProrgressBar.Width - 30
+            MyProgressBar.Width = MyProgressBar.Width - 30
 
             Dim minwidth As Integer
 
@@ -485,9 +484,9 @@ Partial Public Class Form1
             minwidth = minwidth + ToolStripComboBox1.Margin.Left
             minwidth = minwidth + ToolStripComboBox1.Margin.Right
 
-            minwidth = minwidth + MyProrgressBar.Width
-            minwidth = minwidth + MyProrgressBar.Margin.Left
-            minwidth = minwidth + MyProrgressBar.Margin.Right
+            minwidth = minwidth + MyProgressBar.Width
+            minwidth = minwidth + MyProgressBar.Margin.Left
+            minwidth = minwidth + MyProgressBar.Margin.Right
 
             minwidth = minwidth + VolumeCtl.Width
             minwidth = minwidth + VolumeCtl.Margin.Left
@@ -516,7 +515,7 @@ Partial Public Class Form1
 
                 ToolStripButton11.Visible = True
 
-                MyProrgressBar.Width = MyProrgressBar.Width + 30
+                MyProgressBar.Width = MyProgressBar.Width + 30
 
 
                 Me.MinimumSize = New System.Drawing.Size(form1MinWidth, form1MinHeight)
@@ -541,33 +540,33 @@ Partial Public Class Form1
         Dim i As Integer
         ToolStripLabel2.Text = ListBox1.SelectedItem
 
-        skillgrid.Rows.Clear()
+        PlaylistGrid.Rows.Clear()
 
-        Dim j40v As New DataView(Me.MusicDataSet.Table2)
+        Dim playlistview As New DataView(Me.MusicDataSet.Table2)
         ' Quotes in the playlist name are doubled so the RowFilter literal stays valid.
-        j40v.RowFilter = "ID = '" & Replace(ToolStripLabel2.Text, "'", "''") & "'"
-        j40v.Sort = "sortorder" 'orderby
+        playlistview.RowFilter = "ID = '" & Replace(ToolStripLabel2.Text, "'", "''") & "'"
+        playlistview.Sort = "sortorder" 'orderby
 
         playcnt = 0
 
-        For i = 0 To (j40v.Count() - 1)
+        For i = 0 To (playlistview.Count() - 1)
 
             'unknown artists or titles are not played
-            If j40v.Item(i).Row("artist") IsNot Nothing Then
+            If playlistview.Item(i).Row("artist") IsNot Nothing Then
 
-                If Not IsDBNull(j40v.Item(i).Row("artist")) Then
+                If Not IsDBNull(playlistview.Item(i).Row("artist")) Then
 
-                    If j40v.Item(i).Row("artist") <> "" Then
+                    If playlistview.Item(i).Row("artist") <> "" Then
 
-                        If j40v.Item(i).Row("title") IsNot Nothing Then
+                        If playlistview.Item(i).Row("title") IsNot Nothing Then
 
-                            If Not IsDBNull(j40v.Item(i).Row("title")) Then
+                            If Not IsDBNull(playlistview.Item(i).Row("title")) Then
 
-                                If j40v.Item(i).Row("title") <> "" Then
+                                If playlistview.Item(i).Row("title") <> "" Then
                                     ' playcnt counts only rows that have both an artist and a
                                     ' title. Other rows are not shown.
                                     playcnt = playcnt + 1
-                                    skillgrid.Rows.Add(j40v.Item(i).Row("artist"), j40v.Item(i).Row("title"), j40v.Item(i).Row("path"), j40v.Item(i).Row("filename"), j40v.Item(i).Row("ID"), j40v.Item(i).Row("sortorder"))
+                                    PlaylistGrid.Rows.Add(playlistview.Item(i).Row("artist"), playlistview.Item(i).Row("title"), playlistview.Item(i).Row("path"), playlistview.Item(i).Row("filename"), playlistview.Item(i).Row("ID"), playlistview.Item(i).Row("sortorder"))
                                 End If
                             End If
                         End If
@@ -577,7 +576,7 @@ Partial Public Class Form1
 
         Next
 
-        j40v.Dispose()
+        playlistview.Dispose()
 
         DoPlayTime()
     End Sub
@@ -592,7 +591,7 @@ Partial Public Class Form1
 
         PlayTime = New TimeSpan(0, 0, 0)
 
-        For Each dr In skillgrid.Rows
+        For Each dr In PlaylistGrid.Rows
 
             If dr.Cells("artist").Value IsNot Nothing Then
                 If Not IsDBNull(dr.Cells("artist").Value) Then

@@ -35,9 +35,7 @@ start:
             Next
         End If
 
-        Dim s As String
-        s = newname
-        If Len(s) > 28 Then
+        If Len(newname) > 28 Then
             MessageBox.Show("Play List name is too long, input another. (max 28)", _
                     "Invalid name...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             GoTo start
@@ -70,8 +68,8 @@ start:
                 MyRow.Item("ID") = newname
             End If
         Next
-        skillgrid.Update()
-        skillgrid.Refresh()
+        PlaylistGrid.Update()
+        PlaylistGrid.Refresh()
         Application.DoEvents()
         ' Pending grid edits are committed to the DataSet before the adapter writes the changed
         ' rows to the database.

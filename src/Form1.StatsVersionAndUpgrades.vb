@@ -142,18 +142,18 @@ Partial Public Class Form1
                 Try
                     'Gb/Mb is used on sizes depending on if the amount is less that 1Gb
                     Dim totram As Integer
-                    Dim ramram As Integer
+                    Dim freeram As Integer
                     ' Bytes are divided by 1024 twice to get Mb. For example, 536,870,912 bytes is
                     ' 512, which prints as "512Mb", and 8,589,934,592 bytes is 8192, which is not
                     ' under 1024, so it prints as "8.0Gb".
                     totram = CInt(My.Computer.Info.TotalPhysicalMemory / 1024 / 1024)
-                    ramram = CInt(My.Computer.Info.AvailablePhysicalMemory / 1024 / 1024)
+                    freeram = CInt(My.Computer.Info.AvailablePhysicalMemory / 1024 / 1024)
                     If totram < 1024 Then
                         statstext = statstext & "Total RAM: " & Format(My.Computer.Info.TotalPhysicalMemory / 1024 / 1024, "##") & "Mb" & vbCrLf
                     Else
                         statstext = statstext & "Total RAM: " & Format(My.Computer.Info.TotalPhysicalMemory / 1024 / 1024 / 1024, "##.0") & "Gb" & vbCrLf
                     End If
-                    If ramram < 1024 Then
+                    If freeram < 1024 Then
                         statstext = statstext & "Free RAM: " & Format(My.Computer.Info.AvailablePhysicalMemory / 1024 / 1024, "##") & "Mb" & vbCrLf
                     Else
                         statstext = statstext & "Free RAM: " & Format(My.Computer.Info.AvailablePhysicalMemory / 1024 / 1024 / 1024, "##.0") & "Gb" & vbCrLf
@@ -177,21 +177,21 @@ Partial Public Class Form1
 
                 'installation date 
                 Try
-                    Dim fizinfo As System.IO.FileInfo
+                    Dim folderinfo As System.IO.FileInfo
 
                     ' The creation time of the application's base folder is reported as the
                     ' install date.
-                    fizinfo = New System.IO.FileInfo(System.AppDomain.CurrentDomain.BaseDirectory)
+                    folderinfo = New System.IO.FileInfo(System.AppDomain.CurrentDomain.BaseDirectory)
 
                     Dim finstalled As String
-                    finstalled = Format(DateTime.Parse(fizinfo.CreationTime), "dd/MM/yyyy HH:mm:ss")
+                    finstalled = Format(DateTime.Parse(folderinfo.CreationTime), "dd/MM/yyyy HH:mm:ss")
                     statstext = statstext & "Installed: " & finstalled & vbCrLf
                 Catch
 
-                    Dim fizinfo As System.IO.FileInfo
+                    Dim folderinfo As System.IO.FileInfo
 
-                    fizinfo = New System.IO.FileInfo(System.AppDomain.CurrentDomain.BaseDirectory)
-                    statstext = statstext & "Installed: " & fizinfo.CreationTime & vbCrLf
+                    folderinfo = New System.IO.FileInfo(System.AppDomain.CurrentDomain.BaseDirectory)
+                    statstext = statstext & "Installed: " & folderinfo.CreationTime & vbCrLf
                 End Try
 
                 'usage
@@ -395,7 +395,7 @@ nolibrary:
     Private Sub ToolStripLabel1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         'set the control to the top of the toolstrip where it will not be seen when the videoview is active
 
-        MyProrgressBar.Top = ProgressTopMargin
+        MyProgressBar.Top = ProgressTopMargin
 
         VolumeCtl.Top = VolTopMargin
 
@@ -527,10 +527,10 @@ nolibrary:
             ' The last three characters are removed and "lyr" is added. For example, "song.mp3"
             ' becomes "song.lyr". The filepath value must end with a folder separator because it
             ' is joined on directly.
-            Dim variable1 = Strings.Left(DataGridView1.Item("FilenameDataGridViewTextBoxColumn", i).Value, DataGridView1.Item("FilenameDataGridViewTextBoxColumn", i).Value.length - 3)
-            variable1 = DataGridView1.Item("filepath", i).Value & variable1 & "lyr"
-            If My.Computer.FileSystem.FileExists(variable1) Then
-                Dim karcontent As String = My.Computer.FileSystem.ReadAllText(variable1)
+            Dim lyrfile = Strings.Left(DataGridView1.Item("FilenameDataGridViewTextBoxColumn", i).Value, DataGridView1.Item("FilenameDataGridViewTextBoxColumn", i).Value.length - 3)
+            lyrfile = DataGridView1.Item("filepath", i).Value & lyrfile & "lyr"
+            If My.Computer.FileSystem.FileExists(lyrfile) Then
+                Dim karcontent As String = My.Computer.FileSystem.ReadAllText(lyrfile)
                 DataGridView1.Item("karaoketimes", i).Value = karcontent
                 karlist = karlist + 1
                 DataGridView1.Item("karaoke", i).Value = True
@@ -538,7 +538,7 @@ nolibrary:
                 Try
                     ' The .lyr file is deleted only after its text is in the grid. Deletion errors
                     ' are ignored, and the file still counts as imported.
-                    FileIO.FileSystem.DeleteFile(variable1, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+                    FileIO.FileSystem.DeleteFile(lyrfile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
                 Catch
                 End Try
 

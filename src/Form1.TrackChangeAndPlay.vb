@@ -165,8 +165,8 @@ Partial Public Class Form1
 
 			Timer1.Enabled = False
 
-			MyProrgressBar.Value = MyProrgressBar.Minimum
-			ToolTip1.SetToolTip(MyProrgressBar, "")
+			MyProgressBar.Value = MyProgressBar.Minimum
+			ToolTip1.SetToolTip(MyProgressBar, "")
 			TrackPlaying = ""
 			playingBPM = 0
             ToolStripButton3.Text = "Play"
@@ -179,8 +179,7 @@ Partial Public Class Form1
 			PlayCheckedRev()
 		Else
 			If Bass.BASS_ChannelIsActive(Stream) = BASSActive.BASS_ACTIVE_PLAYING AndAlso My.Settings.rewind = True Then
-				Dim playtime As Long = 0
-				Bass.BASS_ChannelSetPosition(Stream, playtime, BASSMode.BASS_POS_BYTES)
+				Bass.BASS_ChannelSetPosition(Stream, 0, BASSMode.BASS_POS_BYTES)
 				If Form2.AutoScrollToolStripMenuItem.Checked Then
 					Form2.ScrollTimer.Interval = myscrollintervaltime
 					Form2.domyscroll()
@@ -262,8 +261,8 @@ Partial Public Class Form1
 	Public Sub playit(ByVal sendertxt As String)
 		Dim length As Long
 		Dim i As Integer
-		Dim outstring As String
-		Dim exetn As String
+		Dim trackpath As String
+		Dim extension As String
 	If DataGridView1.Rows.Count = 0 Then Exit Sub
 
 	' The return value is ignored. Calls after the first successful one fail as already
@@ -278,7 +277,7 @@ Partial Public Class Form1
 		ToolStripButton3.Text = "Stop"
 		mytooltiptext = "Stop"
 		Bass.BASS_ChannelPlay(Stream, False)
-		MyProrgressBar.Top = ProgressTopMargin
+		MyProgressBar.Top = ProgressTopMargin
 		VolumeCtl.Top = VolTopMargin
 		Exit Sub
 	End If
@@ -296,7 +295,7 @@ Partial Public Class Form1
 					tTip.Show("Fading out to previous track...", Me, New Point(ToolStripButton4.Bounds.Location.X + 25, ToolStripButton4.Bounds.Location.Y + 60), 2000)
 				End If
 				Bass.BASS_ChannelSlideAttribute(Stream, BASSAttribute.BASS_ATTRIB_VOL, 0, My.Settings.fadetime * 1000)
-				MyProrgressBar.Top = ProgressTopMargin
+				MyProgressBar.Top = ProgressTopMargin
 				VolumeCtl.Top = VolTopMargin
 				Thread.Sleep(My.Settings.fadetime * 1000)
 			End If
@@ -312,12 +311,12 @@ Partial Public Class Form1
 	' before the chain below is built.
 	Bass.BASS_SetConfig(BASSConfig.BASS_CONFIG_SPLIT_BUFFER, 10000)
 	Bass.BASS_SetConfig(BASSConfig.BASS_CONFIG_BUFFER, 500)
-	outstring = DataGridView1.Item("filepath", DataGridView1.CurrentCell.RowIndex).Value & DataGridView1.Item("FilenameDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value
+	trackpath = DataGridView1.Item("filepath", DataGridView1.CurrentCell.RowIndex).Value & DataGridView1.Item("FilenameDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value
 	' Lower-cased so ".MP3" matches ".mp3".
-	exetn = LCase(IO.Path.GetExtension(outstring))
+	extension = LCase(IO.Path.GetExtension(trackpath))
 	' Only .m4a and .mp3 create a decoder. Any other extension leaves decoder holding the handle
 	' freed above, so the chain fails and the error branch below reports it.
-	If exetn = "" Then
+	If extension = "" Then
 		ToolStripButton3.Image = My.Resources.mp_play
 		ToolStripButton3.Text = "Play"
 		mytooltiptext = "Play Start/Stop/Resume (shortcut s)"
@@ -327,11 +326,11 @@ Partial Public Class Form1
 	' PRESCAN scans the whole file so length and seeking are exact for variable bitrate files, at
 	' the cost of a slower open.
 	If DataGridView1.Item("vbr", DataGridView1.CurrentCell.RowIndex).Value = "Variable" Then
-		If exetn = ".m4a" Then decoder = BassAac.BASS_MP4_StreamCreateFile(outstring, 0, 0, BASSFlag.BASS_STREAM_DECODE Or BASSFlag.BASS_STREAM_PRESCAN)
-		If exetn = ".mp3" Then decoder = Bass.BASS_StreamCreateFile(outstring, 0, 0, BASSFlag.BASS_STREAM_DECODE Or BASSFlag.BASS_STREAM_PRESCAN)
+		If extension = ".m4a" Then decoder = BassAac.BASS_MP4_StreamCreateFile(trackpath, 0, 0, BASSFlag.BASS_STREAM_DECODE Or BASSFlag.BASS_STREAM_PRESCAN)
+		If extension = ".mp3" Then decoder = Bass.BASS_StreamCreateFile(trackpath, 0, 0, BASSFlag.BASS_STREAM_DECODE Or BASSFlag.BASS_STREAM_PRESCAN)
 	Else
-		If exetn = ".m4a" Then decoder = BassAac.BASS_MP4_StreamCreateFile(outstring, 0, 0, BASSFlag.BASS_STREAM_DECODE)
-		If exetn = ".mp3" Then decoder = Bass.BASS_StreamCreateFile(outstring, 0, 0, BASSFlag.BASS_STREAM_DECODE)
+		If extension = ".m4a" Then decoder = BassAac.BASS_MP4_StreamCreateFile(trackpath, 0, 0, BASSFlag.BASS_STREAM_DECODE)
+		If extension = ".mp3" Then decoder = Bass.BASS_StreamCreateFile(trackpath, 0, 0, BASSFlag.BASS_STREAM_DECODE)
 	End If
 
 	' The chain is decoder, then split, then tempo, and only the tempo stream plays. AUTOFREE
@@ -349,8 +348,8 @@ Partial Public Class Form1
 			Bass.BASS_StreamFree(decoder)
 			Bass.BASS_StreamFree(split)
 			Stream = 0
-			MyProrgressBar.Value = MyProrgressBar.Minimum
-			ToolTip1.SetToolTip(MyProrgressBar, "")
+			MyProgressBar.Value = MyProgressBar.Minimum
+			ToolTip1.SetToolTip(MyProgressBar, "")
 			TrackPlaying = ""
 			playingBPM = 0
 			ToolStripButton3.Text = "Play"
@@ -361,15 +360,15 @@ Partial Public Class Form1
 			Exit Sub
 		End If
 		' The progress bar runs in bytes, measured from the position just after playback started.
-		MyProrgressBar.Maximum = Bass.BASS_ChannelGetLength(Stream, BASSMode.BASS_POS_BYTES)
-		MyProrgressBar.Minimum = Bass.BASS_ChannelGetPosition(Stream, BASSMode.BASS_POS_BYTES)
+		MyProgressBar.Maximum = Bass.BASS_ChannelGetLength(Stream, BASSMode.BASS_POS_BYTES)
+		MyProgressBar.Minimum = Bass.BASS_ChannelGetPosition(Stream, BASSMode.BASS_POS_BYTES)
 
 		ToolStripButton3.Image = My.Resources.mp_stop
 		ToolStripButton3.Text = "Stop"
 		mytooltiptext = "Stop"
 
 		DataGridView1.Item("lastplayedDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value = Now
-		MyProrgressBar.Top = ProgressTopMargin
+		MyProgressBar.Top = ProgressTopMargin
 		VolumeCtl.Top = VolTopMargin
 		Timer1.Enabled = True
 		TrackPlaying = DataGridView1.Item("filepath", DataGridView1.CurrentCell.RowIndex).Value & DataGridView1.Item("FilenameDataGridViewTextBoxColumn", DataGridView1.CurrentCell.RowIndex).Value

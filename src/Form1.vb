@@ -68,8 +68,8 @@ Partial Public Class Form1
                         ToolStrip1.CanOverflow = True
                         Me.Text = "MP3 Library Player v" & My.Application.Info.Version.ToString
                         ToolStripButton11.Visible = True
-                        MyProrgressBar.Width = CInt(MyProrgressBar.Width) + 30
-                        MyProrgressBar.Top = ProgressTopMargin
+                        MyProgressBar.Width = MyProgressBar.Width + 30
+                        MyProgressBar.Top = ProgressTopMargin
                         VolumeCtl.Top = VolTopMargin
                         Me.MinimumSize = New System.Drawing.Size(form1MinWidth, form1MinHeight)
                         ' A size of 0,0 removes the maximum-size cap.
@@ -105,7 +105,7 @@ Partial Public Class Form1
         End If
         ' This runs for every message except the mini-mode exit above, so the progress bar and
         ' volume control are put back at their stored top margins before default handling.
-        MyProrgressBar.Top = ProgressTopMargin
+        MyProgressBar.Top = ProgressTopMargin
         VolumeCtl.Top = VolTopMargin
         MyBase.WndProc(m)
     End Sub
@@ -202,10 +202,10 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub AssignData()
-        DataGridView1.AllowUserToAddRows = boolvalue
+    Private Sub AssignAllowUserToAddRows()
+        DataGridView1.AllowUserToAddRows = allowaddrows
     End Sub
-    Private Sub AssignData2()
+    Private Sub ResetTable1Bindings()
         Try
             Table1BindingSource.ResetBindings(True)
         Catch ex As Exception
@@ -215,7 +215,7 @@ Partial Public Class Form1
     ''' This handler receives Created events from the folder watcher, which can run off the UI
     ''' thread. That is why grid changes go through Invoke.
     ''' </summary>
-    Private Sub logchange(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Sub watchfolder_Created(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
         If e.ChangeType = IO.WatcherChangeTypes.Created Then
             ' The loop waits until the new file can be opened with no sharing, polling every 100
             ' ms. It keeps retrying while the file exists and stays locked, and it stops quietly
@@ -234,21 +234,22 @@ Partial Public Class Form1
                 End Try
                 Exit Do
             Loop
-            ' AssignData takes no arguments, so the value it applies is passed through boolvalue.
-            boolvalue = True
+            ' AssignAllowUserToAddRows takes no arguments, so the value it applies is passed through
+            ' allowaddrows.
+            allowaddrows = True
             If Me.DataGridView1.InvokeRequired = True Then
-                Me.DataGridView1.Invoke(New MethodInvoker(AddressOf AssignData))
+                Me.DataGridView1.Invoke(New MethodInvoker(AddressOf AssignAllowUserToAddRows))
             Else
-                DataGridView1.AllowUserToAddRows = boolvalue
+                DataGridView1.AllowUserToAddRows = allowaddrows
             End If
             ' adddropped runs with AllowUserToAddRows on. The setting is turned back off
             ' afterwards.
             adddropped(e.FullPath)
-            boolvalue = False
+            allowaddrows = False
             If Me.DataGridView1.InvokeRequired = True Then
-                Me.DataGridView1.Invoke(New MethodInvoker(AddressOf AssignData))
+                Me.DataGridView1.Invoke(New MethodInvoker(AddressOf AssignAllowUserToAddRows))
             Else
-                DataGridView1.AllowUserToAddRows = boolvalue
+                DataGridView1.AllowUserToAddRows = allowaddrows
             End If
 
             Try
@@ -259,7 +260,7 @@ Partial Public Class Form1
                 MsgBox("A problem has occured saving the library!" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Save error...")
             End Try
             If Me.DataGridView1.InvokeRequired = True Then
-                Me.DataGridView1.Invoke(New MethodInvoker(AddressOf AssignData2))
+                Me.DataGridView1.Invoke(New MethodInvoker(AddressOf ResetTable1Bindings))
             Else
                 Table1BindingSource.ResetBindings(True)
             End If
@@ -270,7 +271,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Sub fred()
+    Sub WatchMusicFolder()
         ' A missing music folder leaves any existing watcher as it is.
         If System.IO.Directory.Exists(My.Settings.mp3path) = False Then
             Exit Sub
@@ -284,7 +285,7 @@ Partial Public Class Form1
                 ' Only changes to file and folder names are watched, which includes newly created
                 ' files.
                 Me.watchfolder.NotifyFilter = System.IO.NotifyFilters.FileName Or System.IO.NotifyFilters.DirectoryName
-                AddHandler Me.watchfolder.Created, AddressOf logchange
+                AddHandler Me.watchfolder.Created, AddressOf watchfolder_Created
                 Me.watchfolder.EnableRaisingEvents = True
             Else
                 ' The Try covers the case where no watcher has been created yet.

@@ -18,7 +18,7 @@ Module Module1
     Public GenreArray() As String
     Public player As libZPlay.ZPlay
     Public VolumeCtl As New TrackBar
-    Public MyProrgressBar As New ProgressBar
+    Public MyProgressBar As New ProgressBar
     ''' <summary>The last value of each effect track bar of Sound, by the track bar's name.</summary>
     Public SavedTrackbars As New Dictionary(Of String, Integer)
     Public hVisDC As IntPtr

@@ -71,7 +71,7 @@ Public Class Options
             MsgBox(settingsmessage, MsgBoxStyle.Critical, "Error updating user settings...")
         End Try
         If Form1.watchfolder IsNot Nothing Then Form1.watchfolder.EnableRaisingEvents = False
-        Form1.fred()
+        Form1.WatchMusicFolder()
         DialogResult = DialogResult.OK
     End Sub
 End Class

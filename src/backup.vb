@@ -14,7 +14,7 @@ Public Class backup
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         'make a copy of access db
         Dim backupname As String
-        Dim change As String
+        Dim stamp As String
 
         Dim result As DialogResult
 
@@ -50,12 +50,12 @@ Public Class backup
         ' Builds a stamp from the weekday name, day without a leading zero, month name, four-digit
         ' year and 24-hour time, all joined by underscores. The .mlp and .mlg files share this
         ' stem, so Restore and Delete can pair them by swapping the last three letters.
-        change = Format(Now, "dddd_%d_MMMM_yyyy_HH_mm_ss")
-        backupname = change & "_MP3LibraryPlayer_BACKUP.mlp"
+        stamp = Format(Now, "dddd_%d_MMMM_yyyy_HH_mm_ss")
+        backupname = stamp & "_MP3LibraryPlayer_BACKUP.mlp"
 
         Dim backupgenresname As String
-        backupgenresname = change & "_MP3LibraryPlayer_BACKUP.mlg"
-        Dim backupname2 As String = change & "_MP3LibraryPlayer_BACKUP"
+        backupgenresname = stamp & "_MP3LibraryPlayer_BACKUP.mlg"
+        Dim backupname2 As String = stamp & "_MP3LibraryPlayer_BACKUP"
         'copy db
         Try
             ' With AllDialogs, Windows shows its own progress and overwrite prompts. DoNothing

@@ -183,8 +183,8 @@ Public Class DialogTests
                    Dim start As Long = Bass.BASS_ChannelGetPosition(Global.mp3player.Module1.samplechannel, BASSMode.BASS_POS_BYTES)
                    Ui.Wait(2200)
                    Assert.InRange(Bass.BASS_ChannelGetPosition(Global.mp3player.Module1.samplechannel, BASSMode.BASS_POS_BYTES) - start, -176400 * 0.1, 176400 * 0.5)
-                   Dim bar As ProgressBar = Global.mp3player.Module1.MyProrgressBar
-                   main.MyProrgressBar_mousedown(bar, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                   Dim bar As ProgressBar = Global.mp3player.Module1.MyProgressBar
+                   main.MyProgressBar_mousedown(bar, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
                    Assert.False(Global.mp3player.Module1.loopOn)
                    Assert.Equal(Color.White, looper.Button3.BackColor)
                End Sub)

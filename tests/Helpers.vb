@@ -171,7 +171,7 @@ Public Module Program
     Public Function Reopen() As Form1
         Global.mp3player.My.Forms.Form1 = Nothing
         Global.mp3player.Module1.VolumeCtl = New TrackBar
-        Global.mp3player.Module1.MyProrgressBar = New ProgressBar
+        Global.mp3player.Module1.MyProgressBar = New ProgressBar
         Dim main As Form1 = Global.mp3player.My.Forms.Form1
         main.Show()
         Return main

@@ -93,8 +93,8 @@ Public Class LyricsTests
                    Assert.Equal("My my", SelectedLine())
                    Ui.Wait(800)
                    Assert.Equal("At Waterloo", SelectedLine())
-                   Dim bar As ProgressBar = Global.mp3player.Module1.MyProrgressBar
-                   main.MyProrgressBar_mousedown(bar, New MouseEventArgs(MouseButtons.Left, 1, CInt(bar.Width * 0.8), 1, 0))
+                   Dim bar As ProgressBar = Global.mp3player.Module1.MyProgressBar
+                   main.MyProgressBar_mousedown(bar, New MouseEventArgs(MouseButtons.Left, 1, CInt(bar.Width * 0.8), 1, 0))
                    Assert.Equal("Napoleon did surrender", SelectedLine())
                    Assert.True(view.endreached)
                    Global.mp3player.My.Settings.rewind = True

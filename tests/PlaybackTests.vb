@@ -142,12 +142,12 @@ Public Class PlaybackTests
         Ui.Run(Sub()
                    Dim main As Form1 = Program.StartWithTracks("a.mp3")
                    main.ToolStripButton3_Click(Nothing, EventArgs.Empty)
-                   Dim bar As ProgressBar = Global.mp3player.Module1.MyProrgressBar
+                   Dim bar As ProgressBar = Global.mp3player.Module1.MyProgressBar
                    Global.mp3player.Module1.trackprogressdislaytype = 1
-                   main.MyProrgressBar_mousemove(bar, New MouseEventArgs(MouseButtons.None, 0, bar.Width \ 2, 1, 0))
+                   main.MyProgressBar_mousemove(bar, New MouseEventArgs(MouseButtons.None, 0, bar.Width \ 2, 1, 0))
                    Ui.Wait(600)
                    Assert.EndsWith(" > Cue 00:01", main.ToolTip1.GetToolTip(bar))
-                   main.MyProrgressBar_mousedown(bar, New MouseEventArgs(MouseButtons.Left, 1, bar.Width \ 2, 1, 0))
+                   main.MyProgressBar_mousedown(bar, New MouseEventArgs(MouseButtons.Left, 1, bar.Width \ 2, 1, 0))
                    Assert.InRange(Position(), 176400 * 0.9, 176400 * 1.2)
                    Global.mp3player.Module1.VolumeCtl.Value = 60
                    Assert.Equal(0.3F, Bass.BASS_GetVolume(), 3)

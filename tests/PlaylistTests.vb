@@ -37,8 +37,8 @@ Public Class PlaylistTests
     Public Sub RemoveSelectedTrackFromAPlaylistNamedWithAnApostrophe()
         Ui.Run(Sub()
                    Dim main As Form1 = WithPlaylist("rock'n roll")
-                   main.skillgrid.ClearSelection()
-                   main.skillgrid.Rows(0).Selected = True
+                   main.PlaylistGrid.ClearSelection()
+                   main.PlaylistGrid.Rows(0).Selected = True
                    Ui.CallPrivate(main, "ToolStripButton14_Click", Nothing, EventArgs.Empty)
                    Assert.Equal({"b.mp3"}, Stored().Select(Function(r) CStr(r("filename"))))
                    Assert.StartsWith("1 tracks", main.playtimelabel.Text)
@@ -49,8 +49,8 @@ Public Class PlaylistTests
     Public Sub RemoveTwoSelectedTracksThenClosePlaylists()
         Ui.Run(Sub()
                    Dim main As Form1 = WithPlaylist()
-                   main.skillgrid.Rows(0).Selected = True
-                   main.skillgrid.Rows(1).Selected = True
+                   main.PlaylistGrid.Rows(0).Selected = True
+                   main.PlaylistGrid.Rows(1).Selected = True
                    Ui.CallPrivate(main, "ToolStripButton14_Click", Nothing, EventArgs.Empty)
                    Assert.Empty(Stored())
                    main.ClosePlaylistToolStripMenuItem.PerformClick()
@@ -62,13 +62,13 @@ Public Class PlaylistTests
     Public Sub DragReordersThePlaylist()
         Ui.Run(Sub()
                    Dim main As Form1 = WithPlaylist()
-                   Dim target As Rectangle = main.skillgrid.GetRowDisplayRectangle(0, False)
-                   Dim screen As Point = main.skillgrid.PointToScreen(New Point(target.Left + 5, target.Top + 3))
-                   Dim data As New DataObject(main.skillgrid.Rows(1))
-                   Ui.CallPrivate(main, "skillgrid_DragDrop", main.skillgrid, New DragEventArgs(data, 0, screen.X, screen.Y, DragDropEffects.Copy, DragDropEffects.Copy))
+                   Dim target As Rectangle = main.PlaylistGrid.GetRowDisplayRectangle(0, False)
+                   Dim screen As Point = main.PlaylistGrid.PointToScreen(New Point(target.Left + 5, target.Top + 3))
+                   Dim data As New DataObject(main.PlaylistGrid.Rows(1))
+                   Ui.CallPrivate(main, "PlaylistGrid_DragDrop", main.PlaylistGrid, New DragEventArgs(data, 0, screen.X, screen.Y, DragDropEffects.Copy, DragDropEffects.Copy))
                    Assert.Equal({"b.mp3", "a.mp3"}, Stored().Select(Function(r) CStr(r("filename"))))
                    Dim file As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {"x.mp3"}), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
-                   Ui.CallPrivate(main, "skillgrid_DragEnter", main.skillgrid, file)
+                   Ui.CallPrivate(main, "PlaylistGrid_DragEnter", main.PlaylistGrid, file)
                    Assert.Equal(DragDropEffects.None, file.Effect)
                End Sub)
     End Sub
@@ -113,14 +113,14 @@ Public Class PlaylistTests
                    Dim again As Form1 = Program.Reopen()
                    Assert.Equal({"Rock"}, again.ListBox1.Items.Cast(Of String)())
                    again.ListBox1.SelectedIndex = 0
-                   Assert.Equal(2, again.skillgrid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+                   Assert.Equal(2, again.PlaylistGrid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
                    Ui.Dialogs.Clear()
                    Dim widths, columns As IEnumerable(Of String)
                    Ui.Inspect = Sub(preview)
                                     Dim document As Object = DirectCast(preview, PrintPreviewDialog).Document
                                     Dim printer As Object = DirectCast(document.GetType().GetField("PrintPage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(document), [Delegate]).Target
                                     widths = DirectCast(printer, Global.DGVPrinterHelper.DGVPrinter).ColumnWidths.Keys.ToList()
-                                    columns = again.skillgrid.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Name).ToList()
+                                    columns = again.PlaylistGrid.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Name).ToList()
                                 End Sub
                    Dim background As Boolean = Global.mp3player.My.Settings.printbackground
                    Global.mp3player.My.Settings.printbackground = True
@@ -167,8 +167,8 @@ Public Class PlaylistFileTests
                    Dim folder As String = Global.mp3player.My.Settings.mp3path & IO.Path.DirectorySeparatorChar
                    Import(main, "road mix.m3u", "#EXTM3U" & vbCrLf & "#EXTINF:-1, x - y" & vbCrLf & "/elsewhere/c.mp3" & vbCrLf & "#EXTINF:-1, x - y" & vbCrLf & "/elsewhere/c.mp3" & vbCrLf & "#EXTINF:-1, x - z" & vbCrLf & "/elsewhere/a.mp3" & vbCrLf & "/elsewhere/b.mp3" & vbCrLf)
                    Assert.Equal("Road Mix", main.ToolStripLabel2.Text)
-                   Assert.Equal({"c.mp3", "a.mp3"}, main.skillgrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("filename").Value)))
-                   Assert.Equal(folder, main.skillgrid.Rows(0).Cells("path").Value)
+                   Assert.Equal({"c.mp3", "a.mp3"}, main.PlaylistGrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("filename").Value)))
+                   Assert.Equal(folder, main.PlaylistGrid.Rows(0).Cells("path").Value)
 
                    Ui.Answers.Enqueue("OK")
                    Ui.CallPrivate(main, "ExportPlaylistToolStripMenuItem_Click", Nothing, EventArgs.Empty)
@@ -183,7 +183,7 @@ Public Class PlaylistFileTests
                    Dim main As Form1 = Program.StartWithTracks("a.mp3", "b.mp3")
                    Import(main, "Party.xml", "<dict>" & vbLf & "<key>Location</key><string>file://localhost/C:/My%20Music/b.mp3</string>" & vbLf & "<key>Location</key><string>file://localhost/C:/Music/notes.txt</string>" & vbLf & "</dict>")
                    Assert.Equal("Party", main.ListBox1.Items(0))
-                   Assert.Equal({"b.mp3"}, main.skillgrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("filename").Value)))
+                   Assert.Equal({"b.mp3"}, main.PlaylistGrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("filename").Value)))
                    Dim stored As New musicDataSet
                    Call New musicDataSetTableAdapters.Table2TableAdapter().Fill(stored.Table2)
                    Assert.Equal("Party", stored.Table2.Rows(0)("ID"))
